@@ -1,0 +1,93 @@
+namespace ESRI.ArcGIS.ArcCatalog
+{
+    using ESRI.ArcGIS.Catalog;
+    using ESRI.ArcGIS.CatalogUI;
+    using ESRI.ArcGIS.Framework;
+    using ESRI.ArcGIS.Geometry;
+    using System;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+    using System.Runtime.InteropServices.ComTypes;
+
+    /// <summary>
+    /// Bound through the IUnknown vtable, so members must keep this order and these signatures;
+    /// reordering or inserting one makes callers hit the wrong slot. Unlike the dispatch form, it
+    /// has no VBAReset.
+    /// </summary>
+    [ComImport, InterfaceType((short)1), Guid("C7A4B69C-62E7-11D2-8D47-080009EE4E51"), TypeLibType((short)0x100)]
+    public interface IGxDocumentEvents
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void ActiveViewChanged();
+        /// <summary>
+        /// Reports whether the menu was handled through an out parameter, whereas the dispatch form
+        /// returns it.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void OnContextMenu([In] int x, [In] int y, out bool handled);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void NewDocument();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void OpenDocument();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void CloseDocument();
+    }
+
+    /// <summary>
+    /// Dispatch counterpart; its type-library flags add dispatchable to the automation flag set on
+    /// the vtable interface.
+    /// </summary>
+    [ComImport, TypeLibType((short)0x1100), Guid("9D0DD4E7-62E7-11D2-8D47-080009EE4E51")]
+    public interface IGxDocumentEventsDisp
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void ActiveViewChanged();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        bool OnContextMenu([In] int x, [In] int y);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void NewDocument();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void OpenDocument();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void CloseDocument();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void VBAReset();
+    }
+
+    /// <summary>
+    /// Each delegate mirrors one event member's signature, so a change to a member needs the same
+    /// change here.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void IGxDocumentEventsDisp_ActiveViewChangedEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEventsDisp_CloseDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEventsDisp_NewDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate bool IGxDocumentEventsDisp_OnContextMenuEventHandler([In] int x, [In] int y);
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEventsDisp_OpenDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEventsDisp_VBAResetEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEvents_ActiveViewChangedEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEvents_CloseDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEvents_NewDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEvents_OnContextMenuEventHandler([In] int x, [In] int y, out bool handled);
+
+    [ComVisible(false)]
+    public delegate void IGxDocumentEvents_OpenDocumentEventHandler();
+}

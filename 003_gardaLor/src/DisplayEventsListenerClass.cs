@@ -1,0 +1,31 @@
+#pragma warning disable 1591
+
+namespace gardaLor
+{
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+    using ESRI.ArcGIS.esriSystem;
+
+    /// <summary>
+    /// No event source interface is named here, unlike the other listeners.
+    /// </summary>
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("76D8EA72-7767-412C-AA3B-6B0E204E00B2"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    public class DisplayEventsListenerClass : IDisplayEvents_Event, DisplayEventsListener, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(System.IntPtr eventInterface);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+
+        /// <summary>
+        /// Connects to the display object raising the events; uid selects the interface.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+}
+#pragma warning restore 1591

@@ -1,0 +1,369 @@
+namespace gardaLor
+{
+    using System;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+    using ESRI.ArcGIS.esriSystem;
+
+    /// <summary>
+    /// A COM coclass import: "new ArcMapEventsListenerClass()" creates the COM object registered
+    /// under this Guid, so the Guid must match the registered class or creation fails.
+    /// ClassInterface 0 (None) means no class interface is generated, so callers reach the object
+    /// only through the interfaces listed after the colon.
+    /// </summary>
+    [ComImport, Guid("C266B2A5-BD6D-4E5B-A6CF-41F8C1F1228E"), TypeLibType((short) 2), ClassInterface((short) 0)]
+    public class ArcMapEventsListenerClass : ArcMapEventsListener, ArcMapEvents_Event, IEventListenerHelper
+    {
+        /// <summary>
+        /// The runtime supplies the body of each InternalCall extern; it has no managed
+        /// implementation here, so the method cannot be stepped into or changed in this file, and
+        /// removing MethodImpl leaves an extern with no body that fails when called.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        /// <summary>
+        /// Shutdown and UnadviseEvents sit alongside AdviseEvents and Startup; when a listener is
+        /// no longer wanted, both should be called rather than only dropping the reference, because
+        /// a managed object held by COM is released by the runtime only when its COM reference
+        /// count drops.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        /// <summary>
+        /// Startup takes a raw IntPtr, so no marshalling or reference counting is done for the
+        /// pointer passed in; the caller must keep whatever it points at alive for as long as the
+        /// listener uses it.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// ComVisible(false) keeps these delegates out of any type library exported from this assembly;
+    /// they exist only for managed handlers attached to the listener events.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void IWorkspaceEditEvents_OnStartEditingEventHandler([In] bool withUndoRedo);
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEditEvents_OnStopEditOperationEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEditEvents_OnStopEditingEventHandler([In] bool saveEdits);
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEditEvents_OnUndoEditOperationEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEvents_OnCreateDatasetEventHandler([In, MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.Geodatabase.IDataset pDataset);
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEvents_OnDeleteDatasetEventHandler([In, MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.Geodatabase.IDataset pDataset);
+
+    [ComVisible(false)]
+    public delegate void IWorkspaceEvents_OnRenameDatasetEventHandler([In, MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.Geodatabase.IDataset pDataset, [In, MarshalAs(UnmanagedType.BStr)] string oldName, [In, MarshalAs(UnmanagedType.BStr)] string newName);
+
+    /// <summary>
+    /// ComSourceInterfaces names, by assembly-qualified name, the event interface whose events this
+    /// class raises in managed code. The assembly name, version and public key token must resolve
+    /// at load time, or the type cannot be loaded. The string ends in "\0\0" because the attribute
+    /// takes a null-separated list ending with a double null; here it names one interface.
+    /// </summary>
+    [ComImport, Guid("AD56F818-A618-4F71-B985-6B63818DD205"), ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Carto.ILayerEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class LayerEventsListenerClass : LayerEventsListener, ILayerEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, Guid("8D966159-26E5-410B-828A-940D42C794A6"), ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IMapControlEvents2, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class MapControlEvents2ListenerClass : MapControlEvents2Listener, IMapControlEvents2_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, Guid("B9A8E13E-A35F-47E3-AE0E-0CA6573FD862"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents2, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class MapEvents2ListenerClass : MapEvents2Listener, IMapEvents2_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents3, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("A7CCE240-40CD-43CE-9543-2D21A36765E0"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    public class MapEvents3ListenerClass : MapEvents3Listener, IMapEvents3_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, Guid("ECC47B0E-37E0-4652-A6EF-FBB289B20382"), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0)]
+    public class MapEventsListenerClass : MapEventsListener, IMapEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), Guid("458388E0-4494-4137-9028-7C954D2EC043"), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapFrameEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class MapFrameEventsListenerClass : MapFrameEventsListener, IMapFrameEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// This class has no ComSourceInterfaces attribute, unlike most of its siblings, so its events
+    /// come only through the interfaces it lists after the colon.
+    /// </summary>
+    [ComImport, Guid("C2423936-3060-4BAC-9239-8D9D2914AC87"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    public class MapSurroundEventsListenerClass : MapSurroundEventsListener, IMapSurroundEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// Like MapSurroundEventsListenerClass, this declares no ComSourceInterfaces attribute.
+    /// </summary>
+    [ComImport, Guid("2FFE5ECA-2C2F-43D3-9F82-B6FD28FE30D9"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    public class MxApplicationEventsListenerClass : MxApplicationEventsListener, MxApplicationEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ClassInterface((short) 0), Guid("7FB84C04-18DC-48F1-A197-8039230B0512"), ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalyst.INAContextEvents, ESRI.ArcGIS.NetworkAnalyst, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2)]
+    public class NAContextEventsListenerClass : NAContextEventsListener, INAContextEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalysis.INetworkLoaderProgress, ESRI.ArcGIS.NetworkAnalysis, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("55C9B61D-6AC7-4816-B0E3-CF1EC4CD7DFA")]
+    public class NetworkLoaderProgressListenerClass : NetworkLoaderProgressListener, INetworkLoaderProgress_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, Guid("22ECC02B-23D6-47D7-9AAD-4C78141D75EE"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2)]
+    public class ObjectClassEventsListenerClass : ObjectClassEventsListener, IObjectClassEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassSchemaEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("B60F5675-6C71-4869-9506-FE0E8A20D5E7"), TypeLibType((short) 2), ClassInterface((short) 0)]
+    public class ObjectClassSchemaEventsListenerClass : ObjectClassSchemaEventsListener, IObjectClassSchemaEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, Guid("5A95E946-7485-4785-864C-0A5C156BCB06"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.GeoDatabaseDistributed.IOperationProgress, ESRI.ArcGIS.GeoDatabaseDistributed, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class OperationProgressListenerClass : OperationProgressListener, IOperationProgress_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, TypeLibType((short) 2), Guid("7153D344-45FB-462F-A934-F6081E2A7E3D"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IPageEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    public class PageEventsListenerClass : PageEventsListener, IPageEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IPageLayoutControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0), Guid("4A1C324C-D5D9-498C-B7E2-93A57ADA5C38")]
+    public class PageLayoutControlEventsListenerClass : PageLayoutControlEventsListener, IPageLayoutControlEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("BCEFF158-F855-4C3E-9E10-E0C3512C5C5C")]
+    public class RasterDataManagementEventsListenerClass : RasterDataManagementEventsListener, IRasterDataManagementEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterStatus2, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), Guid("6302A46C-879F-47B3-8B04-6307A8DA2237"), ClassInterface((short) 0)]
+    public class RasterStatus2ListenerClass : RasterStatus2Listener, IRasterStatus2_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// Also declares no ComSourceInterfaces attribute; events come only from the listed interfaces.
+    /// </summary>
+    [ComImport, Guid("226FE459-B3B8-450A-87D8-870CC8C2F68D"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    public class SxApplicationEventsListenerClass : SxApplicationEventsListener, SxApplicationEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// This ComSourceInterfaces string has no trailing "\0\0", unlike the Carto, NetworkAnalyst and
+    /// raster entries; it still names a single source interface.
+    /// </summary>
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Controls.IToolbarControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("C1D22E06-2452-41EA-AD61-94888CC7C184")]
+    public class ToolbarControlEventsListenerClass : ToolbarControlEventsListener, IToolbarControlEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// The source interface here is taken from the ESRI.ArcGIS.SystemUI assembly, so that assembly,
+    /// at the stated version and key, must be loadable for this type to load.
+    /// </summary>
+    [ComImport, Guid("09E62021-B8C0-452B-889E-2A252940D9B2"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.SystemUI.ITOCControlEvents, ESRI.ArcGIS.SystemUI, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86")]
+    public class TOCControlEventsListenerClass : TOCControlEventsListener, ITOCControlEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+
+    /// <summary>
+    /// Every listener class repeats the same four externs from IEventListenerHelper. Changing a
+    /// signature in one class without the others, or changing its marshalling attributes, breaks
+    /// the vtable layout the COM object expects for that class.
+    /// </summary>
+    [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IWorkspaceEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86"), Guid("9F917CD6-D1C2-4DB3-AC3F-8C64B9F1869B")]
+    public class WorkspaceEventsListenerClass : WorkspaceEventsListener, IWorkspaceEvents_Event, IEventListenerHelper
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Shutdown();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Startup(IntPtr eventInterface);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void UnadviseEvents();
+    }
+}
