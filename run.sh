@@ -1,0 +1,62 @@
+#!/usr/bin/env bash
+# The project's one script.
+#   ./run.sh test            install what is missing, build every project, run every test project
+#   ./run.sh start [options] start the program: the host stand-in with the add-in
+set -e
+cd "$(dirname "$0")"
+ROOT=$PWD
+export MONO_IOMAP=all
+
+install() {
+    local need=()
+    command -v mono >/dev/null || need+=(mono-complete)
+    command -v Xvfb >/dev/null || need+=(xvfb)
+    command -v xauth >/dev/null || need+=(xauth)
+    if [ ${#need[@]} -gt 0 ]; then
+        apt-get update -qq
+        DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
+    fi
+}
+
+build() {
+    for p in stubs/*/*.csproj */src/*.*proj; do
+        dotnet build "$p" -nologo -v q -clp:ErrorsOnly
+    done
+}
+
+display() {
+    if [ -z "$DISPLAY" ]; then
+        Xvfb :87 -nolisten tcp >/dev/null 2>&1 &
+        XVFB=$!
+        export DISPLAY=:87
+    fi
+}
+
+stop_services() {
+    [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
+}
+
+case "$1" in
+test)
+    install
+    build
+    display
+    trap stop_services EXIT
+    fail=0
+    for p in tests/*/*.*proj; do
+        dotnet test "$p" -nologo || fail=1
+    done
+    exit $fail
+    ;;
+start)
+    shift
+    install
+    build
+    echo "The host stand-in comes with part 002 (not built yet)." >&2
+    exit 1
+    ;;
+*)
+    echo "usage: ./run.sh test | ./run.sh start [options]" >&2
+    exit 2
+    ;;
+esac
