@@ -247,9 +247,7 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                 Dim type As Type = Nothing
                 Dim obj As Object = Nothing
 
-                type = System.Type.GetTypeFromProgID( _
-                   "esriFramework.AppRef")
-                obj = System.Activator.CreateInstance(type)
+                obj = CreateObject("esriFramework.AppRef")
                 GlobalVars.theAppReference = CType(obj, IApplication)
             End If
 
@@ -612,8 +610,7 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
         Try
 
             If GlobalVars.theAppReference Is Nothing Then
-                Dim type As Type = System.Type.GetTypeFromProgID("esriFramework.AppRef")
-                Dim obj As Object = Activator.CreateInstance(type)
+                Dim obj As Object = CreateObject("esriFramework.AppRef")
                 GlobalVars.theAppReference = CType(obj, IApplication)
             End If
 

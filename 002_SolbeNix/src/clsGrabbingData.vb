@@ -40,8 +40,7 @@ Public Class clsGrabbingData
             ' calls reuse the stored reference.
             If theAppReference Is Nothing Then
                 ' AppRef returns the ArcMap application that hosts this code.
-                Dim theArcMapType As Type = Type.GetTypeFromProgID("esriFramework.AppRef")
-                Dim theArcMap As Object = Activator.CreateInstance(theArcMapType)
+                Dim theArcMap As Object = CreateObject("esriFramework.AppRef")
                 theAppReference = CType(theArcMap, ESRI.ArcGIS.Framework.IApplication)
             End If
             theApp = theAppReference

@@ -450,9 +450,8 @@ End Function
                 ' theAppReference for later calls.
                 If theAppReference Is Nothing Then
                     Dim pType As Type
-                    pType = Type.GetTypeFromProgID("esriFramework.AppRef")
                     Dim pObj As Object
-                    pObj = System.Activator.CreateInstance(pType)
+                    pObj = CreateObject("esriFramework.AppRef")
                     theAppReference = pObj
                 End If
 
@@ -486,9 +485,8 @@ End Function
         Try
             If theAppReference Is Nothing Then
                 Dim pType As Type
-                pType = Type.GetTypeFromProgID("esriFramework.AppRef")
                 Dim pObj As Object
-                pObj = System.Activator.CreateInstance(pType)
+                pObj = CreateObject("esriFramework.AppRef")
                 theAppReference = pObj
             End If
 
@@ -633,9 +631,8 @@ End Function
         Try
             If theAppReference Is Nothing Then
                 Dim pType As Type
-                pType = Type.GetTypeFromProgID("esriFramework.AppRef")
                 Dim pObj As Object
-                pObj = System.Activator.CreateInstance(pType)
+                pObj = CreateObject("esriFramework.AppRef")
                 theAppReference = pObj
             End If
 
