@@ -123,10 +123,10 @@ caught:
         GetUserName(userBuffer, bufferLength)
         Dim userName As String
         If bufferLength > 0 Then
-            userName = Left(userBuffer, bufferLength)
+            userName = Strings.Left(userBuffer, bufferLength)
         Else : userName = Nothing
         End If
-        userName = LCase(Left(userName, 8))
+        userName = LCase(Strings.Left(userName, 8))
 
     End Sub
 

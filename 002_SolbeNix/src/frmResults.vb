@@ -223,7 +223,7 @@ Public Class frmResults
         ' "dddd" gives the full day name in the current culture. Day is 1–31, Month is 1–12, Hour
         ' is 0–23 and Minute is 0–59. The "yyyy" string is converted implicitly to Short.
         tmpTheDayOfWeek = Format(Today, "dddd")
-        tmpTheDateShortInteger = Day(Today)
+        tmpTheDateShortInteger = DateAndTime.Day(Today)
         tmpTheLOG_MONTHShortInteger = Month(Today)
         tmpTheLOG_YEARShortInteger = Format(Today, "yyyy")
         tmpTheLOG_HOURShortInteger = Hour(TimeOfDay)

@@ -28,6 +28,6 @@ Module modSDSBrowser
   ''' </summary>
   Function ShellOpenFile(ByRef file As String) As Integer
     ' A window handle of 0 means the launch has no owner window.
-    ShellOpenFile = ShellExecute(0, "Open", file, vbNullString, vbNullString, SW_NORMAL)
+    ShellOpenFile = ShellExecute(0, "Open", file, "", "", SW_NORMAL)
   End Function
 End Module

@@ -1,0 +1,82 @@
+// Stand-in for the map application's start: sets the application that AppRef reaches, loads the
+// add-in (SolbeNix.dll beside this program) into the window, and after start runs one call of a
+// COM-callable add-in class when asked, as the host's macro facility would.
+//   ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]
+namespace ArcMap
+{
+    using System;
+    using System.Globalization;
+    using System.IO;
+    using System.Linq;
+    using System.Reflection;
+    using System.Windows.Forms;
+    using ESRI.ArcGIS.Framework;
+    using ESRI.ArcGIS.Geometry;
+    using Microsoft.VisualBasic;
+
+    public static class Program
+    {
+        [STAThread]
+        public static int Main(string[] args)
+        {
+            int srid = 4326;
+            var extent = new Envelope { XMin = -180, YMin = -90, XMax = 180, YMax = 90 };
+            string[] macro = null;
+            for (int i = 0; i < args.Length; i++)
+            {
+                if (args[i] == "--srid" && i + 1 < args.Length)
+                    srid = int.Parse(args[++i], CultureInfo.InvariantCulture);
+                else if (args[i] == "--extent" && i + 1 < args.Length)
+                {
+                    double[] v = args[++i].Split(',').Select(s => double.Parse(s, CultureInfo.InvariantCulture)).ToArray();
+                    extent = new Envelope { XMin = v[0], YMin = v[1], XMax = v[2], YMax = v[3] };
+                }
+                else if (args[i] == "--macro" && i + 2 < args.Length)
+                {
+                    macro = args.Skip(i + 1).ToArray();
+                    break;
+                }
+                else
+                {
+                    Console.Error.WriteLine("usage: ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]");
+                    return 2;
+                }
+            }
+
+            var app = new MxApplication(srid, extent);
+            AppRef.Running = app;
+            var window = new HostWindow(app);
+            window.LoadAddIn(Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SolbeNix.dll")));
+            if (macro != null)
+                window.Shown += delegate
+                {
+                    window.BeginInvoke((Action)delegate
+                    {
+                        try { RunMacro(macro); }
+                        catch (Exception e) { Console.Error.WriteLine(e); }
+                    });
+                };
+            Application.Run(window);
+            return 0;
+        }
+
+        /// <summary>
+        /// Creates the class by ProgId and calls the method with the given arguments, each converted
+        /// to the parameter's type (strings and booleans); prints what it returns.
+        /// </summary>
+        public static object RunMacro(string[] macro)
+        {
+            object target = Interaction.CreateObject(macro[0]);
+            string[] values = macro.Skip(2).ToArray();
+            MethodInfo method = target.GetType().GetMethods()
+                .First(m => m.Name == macro[1] && m.GetParameters().Length == values.Length);
+            object[] arguments = method.GetParameters()
+                .Select((p, i) => Convert.ChangeType(values[i], p.ParameterType.IsByRef ? p.ParameterType.GetElementType() : p.ParameterType, CultureInfo.InvariantCulture))
+                .ToArray();
+            object result = method.Invoke(target, arguments);
+            Console.WriteLine("{0}.{1} returned {2}", macro[0], macro[1], result);
+            Console.Out.Flush();
+            return result;
+        }
+    }
+}
