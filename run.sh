@@ -12,6 +12,8 @@ install() {
     command -v mono >/dev/null || need+=(mono-complete)
     command -v Xvfb >/dev/null || need+=(xvfb)
     command -v xauth >/dev/null || need+=(xauth)
+    command -v gcc >/dev/null || need+=(gcc)
+    command -v make >/dev/null || need+=(make)
     if [ ${#need[@]} -gt 0 ]; then
         apt-get update -qq
         DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
@@ -19,6 +21,7 @@ install() {
 }
 
 build() {
+    make -s -C stubs/native
     for p in stubs/*/*.csproj */src/*.*proj; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
@@ -52,8 +55,9 @@ start)
     shift
     install
     build
-    echo "The host stand-in comes with part 002 (not built yet)." >&2
-    exit 1
+    display
+    trap stop_services EXIT
+    mono stubs/ArcMap/bin/Debug/net48/ArcMap.exe "$@"
     ;;
 *)
     echo "usage: ./run.sh test | ./run.sh start [options]" >&2
