@@ -31,6 +31,58 @@ namespace gardaLor
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseDown(IARControlEvents_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseDown(IARControlEvents_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseUp(IARControlEvents_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseUp(IARControlEvents_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyDown(IARControlEvents_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyDown(IARControlEvents_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyUp(IARControlEvents_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyUp(IARControlEvents_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAction(IARControlEvents_OnActionEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAction(IARControlEvents_OnActionEventHandler value);
     }
 }
 #pragma warning restore 1591

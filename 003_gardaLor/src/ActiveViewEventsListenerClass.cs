@@ -28,6 +28,50 @@ namespace gardaLor
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ItemAdded(IActiveViewEvents_ItemAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ItemAdded(IActiveViewEvents_ItemAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_AfterDraw(IActiveViewEvents_AfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_AfterDraw(IActiveViewEvents_AfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler value);
     }
 }
 #pragma warning restore 1591

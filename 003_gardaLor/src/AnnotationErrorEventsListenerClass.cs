@@ -30,6 +30,14 @@ namespace gardaLor
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ErrorAddingElements(IAnnotationErrorEvents_ErrorAddingElementsEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ErrorAddingElements(IAnnotationErrorEvents_ErrorAddingElementsEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_TooManyOverflow(IAnnotationErrorEvents_TooManyOverflowEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_TooManyOverflow(IAnnotationErrorEvents_TooManyOverflowEventHandler value);
     }
 }
 #pragma warning restore 1591

@@ -27,6 +27,10 @@ namespace gardaLor
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_Label(IBasicOverposterEvents_LabelEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_Label(IBasicOverposterEvents_LabelEventHandler value);
     }
 }
 #pragma warning restore 1591

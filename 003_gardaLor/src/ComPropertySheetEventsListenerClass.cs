@@ -30,6 +30,10 @@ namespace gardaLor
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnApply(IComPropertySheetEvents_OnApplyEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnApply(IComPropertySheetEvents_OnApplyEventHandler value);
     }
 }
 #pragma warning restore 1591

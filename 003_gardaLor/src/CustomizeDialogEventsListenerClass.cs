@@ -29,6 +29,14 @@ namespace gardaLor
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler value);
     }
 }
 #pragma warning restore 1591

@@ -26,6 +26,22 @@ namespace gardaLor
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_DisplayStarted(IDisplayEvents_DisplayStartedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_DisplayStarted(IDisplayEvents_DisplayStartedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_DisplayFinished(IDisplayEvents_DisplayFinishedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_DisplayFinished(IDisplayEvents_DisplayFinishedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_DisplayInvalidated(IDisplayEvents_DisplayInvalidatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_DisplayInvalidated(IDisplayEvents_DisplayInvalidatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_DisplayScrolled(IDisplayEvents_DisplayScrolledEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_DisplayScrolled(IDisplayEvents_DisplayScrolledEventHandler value);
     }
 }
 #pragma warning restore 1591

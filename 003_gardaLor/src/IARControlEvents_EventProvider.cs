@@ -5,7 +5,7 @@ namespace gardaLor
     using System.Collections;
 
     // Provides access to class AR View Events
-    sealed class IARControlEvents_EventProvider : IARControlEvents_Event, System.IDisposable
+    sealed partial class IARControlEvents_EventProvider : IARControlEvents_Event, System.IDisposable
     {
         /// <summary>
         /// Container managing connection points for external components

@@ -11,7 +11,7 @@ namespace gardaLor
 	//    IRealTimeFeedManagerEvents_EventProvider
 	//------------------------------------------------------------
 	internal sealed partial class IRealTimeFeedManagerEvents_EventProvider : 
-		ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_Event, 
+		IRealTimeFeedManagerEvents_Event, 
 		System.IDisposable
 	{
 		#region Member Variables
@@ -61,7 +61,7 @@ namespace gardaLor
 		/// of the same interface are already subscribed. Adding the same handler twice yields two
 		/// sinks, and the handler then runs twice per event.
 		/// </summary>
-		public void add_RealTimeFeedChanged(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler)
+		public void add_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler)
 		{
 
 			// Locks on the provider instance itself, so add, remove and lazy initialization never
@@ -106,7 +106,7 @@ namespace gardaLor
 		/// the same method on the same object still matches. Removing a handler that was never
 		/// added, or removing before any add, does nothing.
 		/// </summary>
-		public void remove_RealTimeFeedChanged(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler)
+		public void remove_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -169,7 +169,7 @@ namespace gardaLor
 		/// Same subscription steps as the other add methods. Only the delegate field filled on the
 		/// new sink differs, so that sink forwards this one event only.
 		/// </summary>
-		public void add_PositionUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler)
+		public void add_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -204,7 +204,7 @@ namespace gardaLor
 		/// Matches only on the position delegate field, so removing here never disconnects a
 		/// handler subscribed to another event.
 		/// </summary>
-		public void remove_PositionUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler)
+		public void remove_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -253,7 +253,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_MagneticVarianceUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler)
+		public void add_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -287,7 +287,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose magnetic variance delegate equals the handler.
 		/// </summary>
-		public void remove_MagneticVarianceUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler)
+		public void remove_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -336,7 +336,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_GroundCourseUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler)
+		public void add_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -370,7 +370,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose ground course delegate equals the handler.
 		/// </summary>
-		public void remove_GroundCourseUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler)
+		public void remove_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -419,7 +419,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_DopInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler)
+		public void add_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -453,7 +453,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose DOP info delegate equals the handler.
 		/// </summary>
-		public void remove_DopInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler)
+		public void remove_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -502,7 +502,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_SatelliteInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler)
+		public void add_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -536,7 +536,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose satellite info delegate equals the handler.
 		/// </summary>
-		public void remove_SatelliteInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler)
+		public void remove_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -585,7 +585,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_DateTimeUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler)
+		public void add_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -619,7 +619,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose date and time delegate equals the handler.
 		/// </summary>
-		public void remove_DateTimeUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler)
+		public void remove_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -668,7 +668,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_DgpsInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler)
+		public void add_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -702,7 +702,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose DGPS info delegate equals the handler.
 		/// </summary>
-		public void remove_DgpsInfoUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler)
+		public void remove_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -751,7 +751,7 @@ namespace gardaLor
 		/// <summary>
 		/// Subscribes one handler through its own new sink and cookie.
 		/// </summary>
-		public void add_ConnectionStatusUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler)
+		public void add_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -785,7 +785,7 @@ namespace gardaLor
 		/// <summary>
 		/// Drops the first sink whose connection status delegate equals the handler.
 		/// </summary>
-		public void remove_ConnectionStatusUpdated(ESRI.ArcGIS.PublisherControls.IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler)
+		public void remove_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -901,7 +901,7 @@ namespace gardaLor
 	//    IRasterDataManagementEvents_EventProvider
 	//------------------------------------------------------------
 	internal sealed partial class IRasterDataManagementEvents_EventProvider : 
-		ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents_Event, 
+		IRasterDataManagementEvents_Event, 
 		System.IDisposable
 	{
 		#region Member Variables
@@ -944,7 +944,7 @@ namespace gardaLor
 		/// <summary>
 		/// One new sink and cookie per call. The same handler added twice is invoked twice.
 		/// </summary>
-		public void add_OnEvent(ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents_OnEventEventHandler handler)
+		public void add_OnEvent(IRasterDataManagementEvents_OnEventEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -979,7 +979,7 @@ namespace gardaLor
 		/// Removes the first sink whose delegate equals the handler. When that was the last one,
 		/// the connection point is released so a later add reconnects.
 		/// </summary>
-		public void remove_OnEvent(ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents_OnEventEventHandler handler)
+		public void remove_OnEvent(IRasterDataManagementEvents_OnEventEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -1091,7 +1091,7 @@ namespace gardaLor
 	//    IFeatureLayerSelectionEvents_EventProvider
 	//------------------------------------------------------------
 	internal sealed partial class IFeatureLayerSelectionEvents_EventProvider : 
-		ESRI.ArcGIS.Carto.IFeatureLayerSelectionEvents_Event, 
+		IFeatureLayerSelectionEvents_Event, 
 		System.IDisposable
 	{
 		#region Member Variables
@@ -1134,7 +1134,7 @@ namespace gardaLor
 		/// <summary>
 		/// One new sink and cookie per call, with the same lazy connect as the other providers.
 		/// </summary>
-		public void add_FeatureLayerSelectionChanged(ESRI.ArcGIS.Carto.IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler)
+		public void add_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);
@@ -1169,7 +1169,7 @@ namespace gardaLor
 		/// Removes the first equal handler. When it was the last one, the connection point is
 		/// released and the list is cleared.
 		/// </summary>
-		public void remove_FeatureLayerSelectionChanged(ESRI.ArcGIS.Carto.IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler)
+		public void remove_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler)
 		{
 
 			System.Threading.Monitor.Enter(this);

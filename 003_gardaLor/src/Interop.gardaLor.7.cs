@@ -82,6 +82,10 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_VisibilityChanged(ILayerEvents_VisibilityChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_VisibilityChanged(ILayerEvents_VisibilityChangedEventHandler value);
     }
 
     [ComImport, Guid("8D966159-26E5-410B-828A-940D42C794A6"), ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IMapControlEvents2, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
@@ -95,6 +99,66 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler value);
     }
 
     [ComImport, Guid("B9A8E13E-A35F-47E3-AE0E-0CA6573FD862"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents2, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
@@ -108,6 +172,14 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_TableChanged(IMapEvents2_TableChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_TableChanged(IMapEvents2_TableChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler value);
     }
 
     [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents3, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("A7CCE240-40CD-43CE-9543-2D21A36765E0"), ClassInterface((short) 0), TypeLibType((short) 2)]
@@ -121,6 +193,14 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler value);
     }
 
     [ComImport, Guid("ECC47B0E-37E0-4652-A6EF-FBB289B20382"), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0)]
@@ -134,6 +214,14 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_VersionChanged(IMapEvents_VersionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_VersionChanged(IMapEvents_VersionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler value);
     }
 
     [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), Guid("458388E0-4494-4137-9028-7C954D2EC043"), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapFrameEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
@@ -147,6 +235,10 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler value);
     }
 
     /// <summary>
@@ -164,6 +256,18 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler value);
     }
 
     /// <summary>
@@ -193,6 +297,14 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnNAContextUpdated(INAContextEvents_OnNAContextUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnNAContextUpdated(INAContextEvents_OnNAContextUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnNAResultUpdated(INAContextEvents_OnNAResultUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnNAResultUpdated(INAContextEvents_OnNAResultUpdatedEventHandler value);
     }
 
     [ComImport, ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalysis.INetworkLoaderProgress, ESRI.ArcGIS.NetworkAnalysis, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("55C9B61D-6AC7-4816-B0E3-CF1EC4CD7DFA")]
@@ -206,6 +318,14 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_PutMessage(INetworkLoaderProgress_PutMessageEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_PutMessage(INetworkLoaderProgress_PutMessageEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_Step(INetworkLoaderProgress_StepEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_Step(INetworkLoaderProgress_StepEventHandler value);
     }
 
     [ComImport, Guid("22ECC02B-23D6-47D7-9AAD-4C78141D75EE"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2)]
@@ -219,6 +339,18 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnCreate(IObjectClassEvents_OnCreateEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnCreate(IObjectClassEvents_OnCreateEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDelete(IObjectClassEvents_OnDeleteEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDelete(IObjectClassEvents_OnDeleteEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnChange(IObjectClassEvents_OnChangeEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnChange(IObjectClassEvents_OnChangeEventHandler value);
     }
 
     [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassSchemaEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("B60F5675-6C71-4869-9506-FE0E8A20D5E7"), TypeLibType((short) 2), ClassInterface((short) 0)]
@@ -232,6 +364,18 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler value);
     }
 
     [ComImport, Guid("5A95E946-7485-4785-864C-0A5C156BCB06"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.GeoDatabaseDistributed.IOperationProgress, ESRI.ArcGIS.GeoDatabaseDistributed, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
@@ -245,6 +389,10 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_Startup(IOperationProgress_StartupEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_Startup(IOperationProgress_StartupEventHandler value);
     }
 
     [ComImport, TypeLibType((short) 2), Guid("7153D344-45FB-462F-A934-F6081E2A7E3D"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IPageEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
@@ -258,6 +406,22 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_PageColorChanged(IPageEvents_PageColorChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_PageColorChanged(IPageEvents_PageColorChangedEventHandler value);
     }
 
     [ComImport, TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IPageLayoutControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0), Guid("4A1C324C-D5D9-498C-B7E2-93A57ADA5C38")]
@@ -271,6 +435,70 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseDown(IPageLayoutControlEvents_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseDown(IPageLayoutControlEvents_OnMouseDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseUp(IPageLayoutControlEvents_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseUp(IPageLayoutControlEvents_OnMouseUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnMouseMove(IPageLayoutControlEvents_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnMouseMove(IPageLayoutControlEvents_OnMouseMoveEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDoubleClick(IPageLayoutControlEvents_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDoubleClick(IPageLayoutControlEvents_OnDoubleClickEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyDown(IPageLayoutControlEvents_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyDown(IPageLayoutControlEvents_OnKeyDownEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnKeyUp(IPageLayoutControlEvents_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnKeyUp(IPageLayoutControlEvents_OnKeyUpEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnOleDrop(IPageLayoutControlEvents_OnOleDropEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnOleDrop(IPageLayoutControlEvents_OnOleDropEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnViewRefreshed(IPageLayoutControlEvents_OnViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnViewRefreshed(IPageLayoutControlEvents_OnViewRefreshedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAfterDraw(IPageLayoutControlEvents_OnAfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAfterDraw(IPageLayoutControlEvents_OnAfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnExtentUpdated(IPageLayoutControlEvents_OnExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnExtentUpdated(IPageLayoutControlEvents_OnExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnFullExtentUpdated(IPageLayoutControlEvents_OnFullExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnFullExtentUpdated(IPageLayoutControlEvents_OnFullExtentUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnFocusMapChanged(IPageLayoutControlEvents_OnFocusMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnFocusMapChanged(IPageLayoutControlEvents_OnFocusMapChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnPageSizeChanged(IPageLayoutControlEvents_OnPageSizeChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnPageSizeChanged(IPageLayoutControlEvents_OnPageSizeChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnPageLayoutReplaced(IPageLayoutControlEvents_OnPageLayoutReplacedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnPageLayoutReplaced(IPageLayoutControlEvents_OnPageLayoutReplacedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnBeforeScreenDraw(IPageLayoutControlEvents_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnBeforeScreenDraw(IPageLayoutControlEvents_OnBeforeScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAfterScreenDraw(IPageLayoutControlEvents_OnAfterScreenDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAfterScreenDraw(IPageLayoutControlEvents_OnAfterScreenDrawEventHandler value);
     }
 
     [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("BCEFF158-F855-4C3E-9E10-E0C3512C5C5C")]
@@ -284,6 +512,10 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnEvent(IRasterDataManagementEvents_OnEventEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnEvent(IRasterDataManagementEvents_OnEventEventHandler value);
     }
 
     [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterStatus2, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), Guid("6302A46C-879F-47B3-8B04-6307A8DA2237"), ClassInterface((short) 0)]
@@ -297,6 +529,18 @@ namespace gardaLor
         public virtual extern void Startup(IntPtr eventInterface);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FireTitle(IRasterStatus2_FireTitleEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FireTitle(IRasterStatus2_FireTitleEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FireMessage(IRasterStatus2_FireMessageEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FireMessage(IRasterStatus2_FireMessageEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FireContinue(IRasterStatus2_FireContinueEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FireContinue(IRasterStatus2_FireContinueEventHandler value);
     }
 
     /// <summary>
@@ -304,58 +548,6 @@ namespace gardaLor
     /// </summary>
     [ComImport, Guid("226FE459-B3B8-450A-87D8-870CC8C2F68D"), ClassInterface((short) 0), TypeLibType((short) 2)]
     public class SxApplicationEventsListenerClass : SxApplicationEventsListener, SxApplicationEvents_Event, IEventListenerHelper
-    {
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Shutdown();
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Startup(IntPtr eventInterface);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void UnadviseEvents();
-    }
-
-    /// <summary>
-    /// This ComSourceInterfaces string has no trailing "\0\0", unlike the Carto, NetworkAnalyst and
-    /// raster entries; it still names a single source interface.
-    /// </summary>
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Controls.IToolbarControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("C1D22E06-2452-41EA-AD61-94888CC7C184")]
-    public class ToolbarControlEventsListenerClass : ToolbarControlEventsListener, IToolbarControlEvents_Event, IEventListenerHelper
-    {
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Shutdown();
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Startup(IntPtr eventInterface);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void UnadviseEvents();
-    }
-
-    /// <summary>
-    /// The source interface here is taken from the ESRI.ArcGIS.SystemUI assembly, so that assembly,
-    /// at the stated version and key, must be loadable for this type to load.
-    /// </summary>
-    [ComImport, Guid("09E62021-B8C0-452B-889E-2A252940D9B2"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.SystemUI.ITOCControlEvents, ESRI.ArcGIS.SystemUI, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86")]
-    public class TOCControlEventsListenerClass : TOCControlEventsListener, ITOCControlEvents_Event, IEventListenerHelper
-    {
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Shutdown();
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Startup(IntPtr eventInterface);
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void UnadviseEvents();
-    }
-
-    /// <summary>
-    /// Every listener class repeats the same four externs from IEventListenerHelper. Changing a
-    /// signature in one class without the others, or changing its marshalling attributes, breaks
-    /// the vtable layout the COM object expects for that class.
-    /// </summary>
-    [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IWorkspaceEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86"), Guid("9F917CD6-D1C2-4DB3-AC3F-8C64B9F1869B")]
-    public class WorkspaceEventsListenerClass : WorkspaceEventsListener, IWorkspaceEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void AdviseEvents([In, MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In, MarshalAs(UnmanagedType.Interface)] UID uid);

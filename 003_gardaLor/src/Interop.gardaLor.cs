@@ -2,7 +2,6 @@ using System;
 using System.Runtime.InteropServices;
 using System.Collections;
 
-using ESRI.ArcGIS.System;
 using ESRI.ArcGIS.PublisherControls;
 using ESRI.ArcGIS.Controls;
 using ESRI.ArcGIS.Carto;

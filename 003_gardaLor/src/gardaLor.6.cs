@@ -33,6 +33,22 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_QueryCancel(IERasterStatus_QueryCancelEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_QueryCancel(IERasterStatus_QueryCancelEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ResetCancel(IERasterStatus_ResetCancelEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ResetCancel(IERasterStatus_ResetCancelEventHandler value);
     }
 
     /// <summary>
@@ -95,6 +111,10 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler value);
     }
 
     /// <summary>
@@ -116,6 +136,10 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_Step(IFeatureProgress_StepEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_Step(IFeatureProgress_StepEventHandler value);
     }
 
     /// <summary>
@@ -162,6 +186,14 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_GeoReferenceModified(IGeoReferenceEvents_GeoReferenceModifiedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_GeoReferenceModified(IGeoReferenceEvents_GeoReferenceModifiedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_GeoReferenceReset(IGeoReferenceEvents_GeoReferenceResetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_GeoReferenceReset(IGeoReferenceEvents_GeoReferenceResetEventHandler value);
     }
 
 
@@ -204,6 +236,46 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler value);
     }
 
 
@@ -225,6 +297,26 @@ namespace gardaLor
         public virtual extern void AdviseEvents([MarshalAs(UnmanagedType.IUnknown)][In] object unkSource, [MarshalAs(UnmanagedType.Interface)][In] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler value);
     }
 
 

@@ -40,6 +40,30 @@ namespace gardaLor
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_BoundsUpdated(ITransformEvents_BoundsUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_BoundsUpdated(ITransformEvents_BoundsUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_VisibleBoundsUpdated(ITransformEvents_VisibleBoundsUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_VisibleBoundsUpdated(ITransformEvents_VisibleBoundsUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_DeviceFrameUpdated(ITransformEvents_DeviceFrameUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_DeviceFrameUpdated(ITransformEvents_DeviceFrameUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_ResolutionUpdated(ITransformEvents_ResolutionUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_ResolutionUpdated(ITransformEvents_ResolutionUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_RotationUpdated(ITransformEvents_RotationUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_RotationUpdated(ITransformEvents_RotationUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_UnitsUpdated(ITransformEvents_UnitsUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_UnitsUpdated(ITransformEvents_UnitsUpdatedEventHandler value);
     }
 
     // *********************************************************************
@@ -69,6 +93,10 @@ namespace gardaLor
         public virtual extern void AdviseEvents([In][MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In][MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnValidate(ITopologyClassEvents_OnValidateEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnValidate(ITopologyClassEvents_OnValidateEventHandler value);
     }
 
     // *********************************************************************
@@ -119,6 +147,22 @@ namespace gardaLor
         public virtual extern void AdviseEvents([In][MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In][MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnArchiveUpdated(IVersionEvents2_OnArchiveUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnArchiveUpdated(IVersionEvents2_OnArchiveUpdatedEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnBeginReconcile(IVersionEvents2_OnBeginReconcileEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnBeginReconcile(IVersionEvents2_OnBeginReconcileEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnPost(IVersionEvents2_OnPostEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnPost(IVersionEvents2_OnPostEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDeleteVersion(IVersionEvents2_OnDeleteVersionEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDeleteVersion(IVersionEvents2_OnDeleteVersionEventHandler value);
     }
 
     // *********************************************************************
@@ -144,6 +188,14 @@ namespace gardaLor
         public virtual extern void AdviseEvents([In][MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In][MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_WMSRequest(IWMSClientEvents_WMSRequestEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_WMSRequest(IWMSClientEvents_WMSRequestEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_WMSException(IWMSClientEvents_WMSExceptionEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_WMSException(IWMSClientEvents_WMSExceptionEventHandler value);
     }
 
     // *********************************************************************
@@ -169,6 +221,34 @@ namespace gardaLor
         public virtual extern void AdviseEvents([In][MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In][MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler value);
     }
 
     // *********************************************************************
@@ -194,6 +274,18 @@ namespace gardaLor
         public virtual extern void AdviseEvents([In][MarshalAs(UnmanagedType.IUnknown)] object unkSource, [In][MarshalAs(UnmanagedType.Interface)] ESRI.ArcGIS.esriSystem.UID uid);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void UnadviseEvents();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler value);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler value);
     }
 
     // Constants for enum esriCodeConverterStatus
