@@ -24,13 +24,14 @@ namespace ESRI.ArcGIS.esriSystem
         }
     }
 
-    public partial class UID
+    public partial interface UID
     {
-        public object Value { get; set; }
+        object Value { get; set; }
     }
 
     public partial class UIDClass : UID
     {
+        public object Value { get; set; }
     }
 
     public partial interface IVariantArray
