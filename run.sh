@@ -22,7 +22,9 @@ install() {
 
 build() {
     make -s -C stubs/native
-    for p in stubs/*/*.csproj */src/*.*proj; do
+    local projects=("$@")
+    [ $# -gt 0 ] || projects=(stubs/*/*.csproj */src/*.*proj)
+    for p in "${projects[@]}"; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
 }
@@ -54,7 +56,7 @@ test)
 start)
     shift
     install
-    build
+    build stubs/ArcMap/ArcMap.csproj
     display
     trap stop_services EXIT
     mono stubs/ArcMap/bin/Debug/net48/ArcMap.exe "$@"
