@@ -2,6 +2,7 @@
 // add-in (SolbeNix.dll beside this program) into the window, and after start runs one call of a
 // COM-callable add-in class when asked, as the host's macro facility would.
 //   ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]
+// A macro argument for a string array parameter is its elements separated by ';'.
 namespace ArcMap
 {
     using System;
@@ -62,21 +63,29 @@ namespace ArcMap
 
         /// <summary>
         /// Creates the class by ProgId and calls the method with the given arguments, each converted
-        /// to the parameter's type (strings and booleans); prints what it returns.
+        /// to the parameter's type (strings, booleans, numbers, string arrays); optional parameters
+        /// left out take their defaults. Prints what it returns.
         /// </summary>
         public static object RunMacro(string[] macro)
         {
             object target = Interaction.CreateObject(macro[0]);
             string[] values = macro.Skip(2).ToArray();
-            MethodInfo method = target.GetType().GetMethods()
-                .First(m => m.Name == macro[1] && m.GetParameters().Length == values.Length);
-            object[] arguments = method.GetParameters()
-                .Select((p, i) => Convert.ChangeType(values[i], p.ParameterType.IsByRef ? p.ParameterType.GetElementType() : p.ParameterType, CultureInfo.InvariantCulture))
-                .ToArray();
+            MethodInfo method = target.GetType().GetMethods().First(m => m.Name == macro[1]
+                && m.GetParameters().Count(p => !p.IsOptional) <= values.Length && values.Length <= m.GetParameters().Length);
+            object[] arguments = method.GetParameters().Select((p, i) => i < values.Length ? Argument(values[i], p) : p.DefaultValue).ToArray();
             object result = method.Invoke(target, arguments);
             Console.WriteLine("{0}.{1} returned {2}", macro[0], macro[1], result);
             Console.Out.Flush();
             return result;
+        }
+
+        /// <summary>The value for the parameter; a string array takes the value's ';'-separated parts.</summary>
+        private static object Argument(string value, ParameterInfo parameter)
+        {
+            Type type = parameter.ParameterType.IsByRef ? parameter.ParameterType.GetElementType() : parameter.ParameterType;
+            if (type == typeof(string[]))
+                return value.Split(';');
+            return Convert.ChangeType(value, type, CultureInfo.InvariantCulture);
         }
     }
 }
