@@ -2,7 +2,6 @@
 
 namespace gardaLor
 {
-    using ESRI.ArcGIS.SystemUI;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 

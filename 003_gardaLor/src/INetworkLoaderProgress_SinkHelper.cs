@@ -1,5 +1,4 @@
 using System.Runtime.InteropServices;
-using ESRI.ArcGIS;
 using ESRI.ArcGIS.NetworkAnalysis;
 
 namespace gardaLor

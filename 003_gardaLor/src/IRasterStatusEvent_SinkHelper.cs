@@ -1,6 +1,5 @@
 using System;
 using System.Runtime.InteropServices;
-using ESRI.ArcGIS;
 using ESRI.ArcGIS.DataSourcesRaster;
 
 namespace gardaLor

@@ -1,7 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
 using System.Collections;
-using ESRI.ArcGIS;
 using ESRI.ArcGIS.Carto;
 
 namespace gardaLor

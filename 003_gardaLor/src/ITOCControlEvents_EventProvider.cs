@@ -2,8 +2,6 @@ using System;
 using System.Collections;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
-using ESRI.ArcGIS;
-using ESRI.ArcGIS.Controls;
 
 namespace gardaLor
 {

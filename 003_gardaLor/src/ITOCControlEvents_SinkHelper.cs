@@ -1,4 +1,3 @@
-using ESRI.ArcGIS;
 using ESRI.ArcGIS.Controls;
 using System.Runtime.InteropServices;
 

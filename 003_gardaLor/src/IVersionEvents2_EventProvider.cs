@@ -1,8 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
 using System.Collections;
-using ESRI.ArcGIS;
-using ESRI.ArcGIS.Geodatabase;
 
 namespace gardaLor
 {

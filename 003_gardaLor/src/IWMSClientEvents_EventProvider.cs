@@ -6,7 +6,6 @@ namespace gardaLor
     using System.Collections;
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
-    using ESRI.ArcGIS.esriSystem;
 
 	internal sealed partial class IWMSClientEvents_EventProvider : IWMSClientEvents_Event, IDisposable
 	{

@@ -1,7 +1,4 @@
 using System;
-using ESRI.ArcGIS.DataSourcesRaster;
-using ESRI.ArcGIS.Carto;
-using ESRI.ArcGIS.Geodatabase;
 
 namespace gardaLor
 {

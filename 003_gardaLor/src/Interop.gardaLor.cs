@@ -2,20 +2,8 @@ using System;
 using System.Runtime.InteropServices;
 using System.Collections;
 
-using ESRI.ArcGIS.PublisherControls;
-using ESRI.ArcGIS.Controls;
 using ESRI.ArcGIS.Carto;
-using ESRI.ArcGIS.Geometry;
-using ESRI.ArcGIS.Display;
-using ESRI.ArcGIS.GlobeCore;
-using ESRI.ArcGIS.Analyst3D;
-using ESRI.ArcGIS.GeoDatabaseDistributed;
-using ESRI.ArcGIS.Geodatabase;
-using ESRI.ArcGIS.DataSourcesRaster;
-using ESRI.ArcGIS.NetworkAnalysis;
 using ESRI.ArcGIS.SystemUI;
-using ESRI.ArcGIS.NetworkAnalyst;
-using ESRI.ArcGIS.GISClient;
 
 namespace gardaLor
 {

@@ -4,7 +4,6 @@ using System;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
 using System.Collections;
-using ESRI.ArcGIS.SystemUI;
 using ESRI.ArcGIS.PublisherControls;
 
     /// <summary>
@@ -185,8 +184,6 @@ using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
 using System.Collections;
 using System.Threading;
-using ESRI.ArcGIS.SystemUI;
-using ESRI.ArcGIS.PublisherControls;
 
     internal sealed partial class IRasterStatusEvent_EventProvider : IDisposable,  IRasterStatusEvent_Event
     {

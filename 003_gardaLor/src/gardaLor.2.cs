@@ -4,7 +4,6 @@ namespace gardaLor
     using System.Collections;
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
-    using ESRI.ArcGIS.Carto;
     using ESRI.ArcGIS.Display;
     using ESRI.ArcGIS.NetworkAnalyst;
     
