@@ -9,60 +9,60 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IARControlEvents_Event
     {
-        void add_OnMouseDown(IARControlEvents_OnMouseDownEventHandler a);
-        void remove_OnMouseDown(IARControlEvents_OnMouseDownEventHandler a);
-        void add_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler a);
-        void remove_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler a);
-        void add_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler a);
-        void remove_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler a);
-        void add_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler a);
-        void remove_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler a);
-        void add_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler a);
-        void remove_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler a);
-        void add_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler a);
-        void remove_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler a);
-        void add_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler a);
-        void remove_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler a);
-        void add_OnMouseUp(IARControlEvents_OnMouseUpEventHandler a);
-        void remove_OnMouseUp(IARControlEvents_OnMouseUpEventHandler a);
-        void add_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler a);
-        void remove_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler a);
-        void add_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler a);
-        void remove_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler a);
-        void add_OnKeyDown(IARControlEvents_OnKeyDownEventHandler a);
-        void remove_OnKeyDown(IARControlEvents_OnKeyDownEventHandler a);
-        void add_OnKeyUp(IARControlEvents_OnKeyUpEventHandler a);
-        void remove_OnKeyUp(IARControlEvents_OnKeyUpEventHandler a);
-        void add_OnAction(IARControlEvents_OnActionEventHandler a);
-        void remove_OnAction(IARControlEvents_OnActionEventHandler a);
+        void add_OnMouseDown(IARControlEvents_OnMouseDownEventHandler value);
+        void remove_OnMouseDown(IARControlEvents_OnMouseDownEventHandler value);
+        void add_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler value);
+        void remove_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler value);
+        void add_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler value);
+        void remove_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler value);
+        void add_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler value);
+        void remove_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler value);
+        void add_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler value);
+        void remove_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler value);
+        void add_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler value);
+        void remove_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler value);
+        void add_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler value);
+        void remove_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler value);
+        void add_OnMouseUp(IARControlEvents_OnMouseUpEventHandler value);
+        void remove_OnMouseUp(IARControlEvents_OnMouseUpEventHandler value);
+        void add_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler value);
+        void remove_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler value);
+        void add_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler value);
+        void remove_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler value);
+        void add_OnKeyDown(IARControlEvents_OnKeyDownEventHandler value);
+        void remove_OnKeyDown(IARControlEvents_OnKeyDownEventHandler value);
+        void add_OnKeyUp(IARControlEvents_OnKeyUpEventHandler value);
+        void remove_OnKeyUp(IARControlEvents_OnKeyUpEventHandler value);
+        void add_OnAction(IARControlEvents_OnActionEventHandler value);
+        void remove_OnAction(IARControlEvents_OnActionEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IActiveViewEvents), typeof(IActiveViewEvents_EventProvider))]
     [ComVisible(false)]
     public interface IActiveViewEvents_Event
     {
-        void add_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler aContentsChangedDelegate);
-        void remove_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler aContentsChangedDelegate);
-        void add_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler aContentsClearedDelegate);
-        void remove_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler aContentsClearedDelegate);
-        void add_ItemAdded(IActiveViewEvents_ItemAddedEventHandler aItemAddedDelegate);
-        void remove_ItemAdded(IActiveViewEvents_ItemAddedEventHandler aItemAddedDelegate);
-        void add_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler aItemDeletedDelegate);
-        void remove_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler aItemDeletedDelegate);
-        void add_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler aItemReorderedDelegate);
-        void remove_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler aItemReorderedDelegate);
-        void add_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler aSelectionChangedDelegate);
-        void remove_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler aSelectionChangedDelegate);
-        void add_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler aViewRefreshedDelegate);
-        void remove_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler aViewRefreshedDelegate);
-        void add_AfterDraw(IActiveViewEvents_AfterDrawEventHandler aAfterDrawDelegate);
-        void remove_AfterDraw(IActiveViewEvents_AfterDrawEventHandler aAfterDrawDelegate);
-        void add_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler aAfterItemDrawDelegate);
-        void remove_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler aAfterItemDrawDelegate);
-        void add_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler aFocusMapChangedDelegate);
-        void remove_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler aFocusMapChangedDelegate);
-        void add_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler aSpatialReferenceChangedDelegate);
-        void remove_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler aSpatialReferenceChangedDelegate);
+        void add_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler value);
+        void remove_ContentsChanged(IActiveViewEvents_ContentsChangedEventHandler value);
+        void add_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler value);
+        void remove_ContentsCleared(IActiveViewEvents_ContentsClearedEventHandler value);
+        void add_ItemAdded(IActiveViewEvents_ItemAddedEventHandler value);
+        void remove_ItemAdded(IActiveViewEvents_ItemAddedEventHandler value);
+        void add_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler value);
+        void remove_ItemDeleted(IActiveViewEvents_ItemDeletedEventHandler value);
+        void add_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler value);
+        void remove_ItemReordered(IActiveViewEvents_ItemReorderedEventHandler value);
+        void add_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler value);
+        void remove_SelectionChanged(IActiveViewEvents_SelectionChangedEventHandler value);
+        void add_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler value);
+        void remove_ViewRefreshed(IActiveViewEvents_ViewRefreshedEventHandler value);
+        void add_AfterDraw(IActiveViewEvents_AfterDrawEventHandler value);
+        void remove_AfterDraw(IActiveViewEvents_AfterDrawEventHandler value);
+        void add_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler value);
+        void remove_AfterItemDraw(IActiveViewEvents_AfterItemDrawEventHandler value);
+        void add_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler value);
+        void remove_FocusMapChanged(IActiveViewEvents_FocusMapChangedEventHandler value);
+        void add_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler value);
+        void remove_SpatialReferenceChanged(IActiveViewEvents_SpatialReferenceChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IAnnotationErrorEvents), typeof(IAnnotationErrorEvents_EventProvider))]
@@ -87,18 +87,18 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IComPropertySheetEvents_Event
     {
-        void add_OnApply(IComPropertySheetEvents_OnApplyEventHandler aOnApplyDelegate);
-        void remove_OnApply(IComPropertySheetEvents_OnApplyEventHandler aOnApplyDelegate);
+        void add_OnApply(IComPropertySheetEvents_OnApplyEventHandler value);
+        void remove_OnApply(IComPropertySheetEvents_OnApplyEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Controls.ICustomizeDialogEvents), typeof(ICustomizeDialogEvents_EventProvider))]
     [ComVisible(false)]
     public interface ICustomizeDialogEvents_Event
     {
-        void add_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler handler);
-        void remove_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler handler);
-        void add_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler handler);
-        void remove_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler handler);
+        void add_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler value);
+        void remove_OnStartDialog(ICustomizeDialogEvents_OnStartDialogEventHandler value);
+        void add_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler value);
+        void remove_OnCloseDialog(ICustomizeDialogEvents_OnCloseDialogEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Display.IDisplayEvents), typeof(IDisplayEvents_EventProvider))]
@@ -119,30 +119,30 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IERasterStatus_Event
     {
-        void add_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler handler);
-        void remove_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler handler);
-        void add_QueryCancel(IERasterStatus_QueryCancelEventHandler handler);
-        void remove_QueryCancel(IERasterStatus_QueryCancelEventHandler handler);
-        void add_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler handler);
-        void remove_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler handler);
-        void add_ResetCancel(IERasterStatus_ResetCancelEventHandler handler);
-        void remove_ResetCancel(IERasterStatus_ResetCancelEventHandler handler);
+        void add_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler value);
+        void remove_UpdateTaskName(IERasterStatus_UpdateTaskNameEventHandler value);
+        void add_QueryCancel(IERasterStatus_QueryCancelEventHandler value);
+        void remove_QueryCancel(IERasterStatus_QueryCancelEventHandler value);
+        void add_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler value);
+        void remove_UpdateTaskStatus(IERasterStatus_UpdateTaskStatusEventHandler value);
+        void add_ResetCancel(IERasterStatus_ResetCancelEventHandler value);
+        void remove_ResetCancel(IERasterStatus_ResetCancelEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IFeatureLayerSelectionEvents), typeof(IFeatureLayerSelectionEvents_EventProvider))]
     [ComVisible(false)]
     public interface IFeatureLayerSelectionEvents_Event
     {
-        void add_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler);
-        void remove_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler handler);
+        void add_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler value);
+        void remove_FeatureLayerSelectionChanged(IFeatureLayerSelectionEvents_FeatureLayerSelectionChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IFeatureProgress), typeof(IFeatureProgress_EventProvider))]
     [ComVisible(false)]
     public interface IFeatureProgress_Event
     {
-        void add_Step(IFeatureProgress_StepEventHandler handler);
-        void remove_Step(IFeatureProgress_StepEventHandler handler);
+        void add_Step(IFeatureProgress_StepEventHandler value);
+        void remove_Step(IFeatureProgress_StepEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IGeoReferenceEvents), typeof(IGeoReferenceEvents_EventProvider))]
@@ -159,42 +159,42 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IGlobeDisplayEvents_Event
     {
-        void add_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler_Renamed);
-        void remove_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler_Renamed);
-        void add_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler_Renamed);
-        void remove_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler_Renamed);
-        void add_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler_Renamed);
-        void remove_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler_Renamed);
-        void add_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler_Renamed);
-        void remove_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler_Renamed);
-        void add_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler_Renamed);
-        void remove_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler_Renamed);
-        void add_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler_Renamed);
-        void remove_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler_Renamed);
-        void add_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler_Renamed);
-        void remove_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler_Renamed);
-        void add_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler_Renamed);
-        void remove_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler_Renamed);
-        void add_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler_Renamed);
-        void remove_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler_Renamed);
-        void add_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler_Renamed);
-        void remove_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler_Renamed);
+        void add_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler value);
+        void remove_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler value);
+        void add_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler value);
+        void remove_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler value);
+        void add_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler value);
+        void remove_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler value);
+        void add_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler value);
+        void remove_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler value);
+        void add_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler value);
+        void remove_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler value);
+        void add_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler value);
+        void remove_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler value);
+        void add_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler value);
+        void remove_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler value);
+        void add_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler value);
+        void remove_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler value);
+        void add_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler value);
+        void remove_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler value);
+        void add_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler value);
+        void remove_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IGraphicsContainerEvents), typeof(IGraphicsContainerEvents_EventProvider))]
     [ComVisible(false)]
     public interface IGraphicsContainerEvents_Event
     {
-        void add_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler handler);
-        void remove_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler handler);
-        void add_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler handler);
-        void remove_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler handler);
-        void add_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler handler);
-        void remove_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler handler);
-        void add_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler handler);
-        void remove_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler handler);
-        void add_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler handler);
-        void remove_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler handler);
+        void add_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler value);
+        void remove_ElementAdded(IGraphicsContainerEvents_ElementAddedEventHandler value);
+        void add_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler value);
+        void remove_ElementsAdded(IGraphicsContainerEvents_ElementsAddedEventHandler value);
+        void add_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler value);
+        void remove_ElementDeleted(IGraphicsContainerEvents_ElementDeletedEventHandler value);
+        void add_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler value);
+        void remove_AllElementsDeleted(IGraphicsContainerEvents_AllElementsDeletedEventHandler value);
+        void add_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler value);
+        void remove_ElementUpdated(IGraphicsContainerEvents_ElementUpdatedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.ILayerEvents), typeof(ILayerEvents_EventProvider))]
@@ -209,86 +209,86 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IMapControlEvents2_Event
     {
-        void add_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler handler);
-        void remove_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler handler);
-        void add_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler handler);
-        void remove_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler handler);
-        void add_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler handler);
-        void remove_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler handler);
-        void add_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler handler);
-        void remove_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler handler);
-        void add_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler handler);
-        void remove_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler handler);
-        void add_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler handler);
-        void remove_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler handler);
-        void add_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler handler);
-        void remove_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler handler);
-        void add_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler handler);
-        void remove_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler handler);
-        void add_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler handler);
-        void remove_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler handler);
-        void add_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler handler);
-        void remove_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler handler);
-        void add_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler handler);
-        void remove_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler handler);
-        void add_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler handler);
-        void remove_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler handler);
-        void add_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler handler);
-        void remove_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler handler);
-        void add_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler handler);
-        void remove_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler handler);
-        void add_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler handler);
-        void remove_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler handler);
+        void add_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler value);
+        void remove_OnMouseDown(IMapControlEvents2_OnMouseDownEventHandler value);
+        void add_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler value);
+        void remove_OnMouseUp(IMapControlEvents2_OnMouseUpEventHandler value);
+        void add_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler value);
+        void remove_OnMouseMove(IMapControlEvents2_OnMouseMoveEventHandler value);
+        void add_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler value);
+        void remove_OnDoubleClick(IMapControlEvents2_OnDoubleClickEventHandler value);
+        void add_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler value);
+        void remove_OnSelectionChanged(IMapControlEvents2_OnSelectionChangedEventHandler value);
+        void add_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler value);
+        void remove_OnViewRefreshed(IMapControlEvents2_OnViewRefreshedEventHandler value);
+        void add_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler value);
+        void remove_OnBeforeScreenDraw(IMapControlEvents2_OnBeforeScreenDrawEventHandler value);
+        void add_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler value);
+        void remove_OnAfterScreenDraw(IMapControlEvents2_OnAfterScreenDrawEventHandler value);
+        void add_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler value);
+        void remove_OnAfterDraw(IMapControlEvents2_OnAfterDrawEventHandler value);
+        void add_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler value);
+        void remove_OnExtentUpdated(IMapControlEvents2_OnExtentUpdatedEventHandler value);
+        void add_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler value);
+        void remove_OnFullExtentUpdated(IMapControlEvents2_OnFullExtentUpdatedEventHandler value);
+        void add_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler value);
+        void remove_OnOleDrop(IMapControlEvents2_OnOleDropEventHandler value);
+        void add_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler value);
+        void remove_OnKeyDown(IMapControlEvents2_OnKeyDownEventHandler value);
+        void add_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler value);
+        void remove_OnKeyUp(IMapControlEvents2_OnKeyUpEventHandler value);
+        void add_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler value);
+        void remove_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IMapEvents2), typeof(IMapEvents2_EventProvider))]
     [ComVisible(false)]
     public interface IMapEvents2_Event
     {
-        void add_TableChanged(IMapEvents2_TableChangedEventHandler opDelegate);
-        void remove_TableChanged(IMapEvents2_TableChangedEventHandler opDelegate);
-        void add_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler opDelegate);
-        void remove_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler opDelegate);
+        void add_TableChanged(IMapEvents2_TableChangedEventHandler value);
+        void remove_TableChanged(IMapEvents2_TableChangedEventHandler value);
+        void add_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler value);
+        void remove_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IMapEvents3), typeof(IMapEvents3_EventProvider))]
     [ComVisible(false)]
     public interface IMapEvents3_Event
     {
-        void add_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler opDelegate);
-        void remove_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler opDelegate);
-        void add_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler opDelegate);
-        void remove_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler opDelegate);
+        void add_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler value);
+        void remove_BeginBuildCache(IMapEvents3_BeginBuildCacheEventHandler value);
+        void add_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler value);
+        void remove_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IMapEvents), typeof(IMapEvents_EventProvider))]
     [ComVisible(false)]
     public interface IMapEvents_Event
     {
-        void add_VersionChanged(IMapEvents_VersionChangedEventHandler EventSink);
-        void remove_VersionChanged(IMapEvents_VersionChangedEventHandler EventSink);
-        void add_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler EventSink);
-        void remove_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler EventSink);
+        void add_VersionChanged(IMapEvents_VersionChangedEventHandler value);
+        void remove_VersionChanged(IMapEvents_VersionChangedEventHandler value);
+        void add_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler value);
+        void remove_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IMapFrameEvents), typeof(IMapFrameEvents_EventProvider))]
     [ComVisible(false)]
     public interface IMapFrameEvents_Event
     {
-        void add_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler aMapFrameResizedDelegate);
-        void remove_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler aMapFrameResizedDelegate);
+        void add_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler value);
+        void remove_MapFrameResized(IMapFrameEvents_MapFrameResizedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IMapSurroundEvents), typeof(IMapSurroundEvents_EventProvider))]
     [ComVisible(false)]
     public interface IMapSurroundEvents_Event
     {
-        void add_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler opDelegate);
-        void remove_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler opDelegate);
-        void add_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler opDelegate);
-        void remove_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler opDelegate);
-        void add_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler opDelegate);
-        void remove_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler opDelegate);
+        void add_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler value);
+        void remove_ContentsChanged(IMapSurroundEvents_ContentsChangedEventHandler value);
+        void add_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler value);
+        void remove_BeforeDraw(IMapSurroundEvents_BeforeDrawEventHandler value);
+        void add_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler value);
+        void remove_AfterDraw(IMapSurroundEvents_AfterDrawEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.NetworkAnalyst.INAContextEvents), typeof(INAContextEvents_EventProvider))]
@@ -315,24 +315,24 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IObjectClassEvents_Event
     {
-        void add_OnCreate(IObjectClassEvents_OnCreateEventHandler handler);
-        void remove_OnCreate(IObjectClassEvents_OnCreateEventHandler handler);
-        void add_OnDelete(IObjectClassEvents_OnDeleteEventHandler handler);
-        void remove_OnDelete(IObjectClassEvents_OnDeleteEventHandler handler);
-        void add_OnChange(IObjectClassEvents_OnChangeEventHandler handler);
-        void remove_OnChange(IObjectClassEvents_OnChangeEventHandler handler);
+        void add_OnCreate(IObjectClassEvents_OnCreateEventHandler value);
+        void remove_OnCreate(IObjectClassEvents_OnCreateEventHandler value);
+        void add_OnDelete(IObjectClassEvents_OnDeleteEventHandler value);
+        void remove_OnDelete(IObjectClassEvents_OnDeleteEventHandler value);
+        void add_OnChange(IObjectClassEvents_OnChangeEventHandler value);
+        void remove_OnChange(IObjectClassEvents_OnChangeEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IObjectClassSchemaEvents), typeof(IObjectClassSchemaEvents_EventProvider))]
     [ComVisible(false)]
     public interface IObjectClassSchemaEvents_Event
     {
-        void add_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler handler);
-        void remove_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler handler);
-        void add_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler handler);
-        void remove_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler handler);
-        void add_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler handler);
-        void remove_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler handler);
+        void add_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler value);
+        void remove_OnAddField(IObjectClassSchemaEvents_OnAddFieldEventHandler value);
+        void add_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler value);
+        void remove_OnDeleteField(IObjectClassSchemaEvents_OnDeleteFieldEventHandler value);
+        void add_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler value);
+        void remove_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.GeoDatabaseDistributed.IOperationProgress), typeof(IOperationProgress_EventProvider))]
@@ -347,14 +347,14 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IPageEvents_Event
     {
-        void add_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler EventSink);
-        void remove_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler EventSink);
-        void add_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler EventSink);
-        void remove_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler EventSink);
-        void add_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler EventSink);
-        void remove_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler EventSink);
-        void add_PageColorChanged(IPageEvents_PageColorChangedEventHandler EventSink);
-        void remove_PageColorChanged(IPageEvents_PageColorChangedEventHandler EventSink);
+        void add_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler value);
+        void remove_PageUnitsChanged(IPageEvents_PageUnitsChangedEventHandler value);
+        void add_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler value);
+        void remove_PageSizeChanged(IPageEvents_PageSizeChangedEventHandler value);
+        void add_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler value);
+        void remove_PageMarginsChanged(IPageEvents_PageMarginsChangedEventHandler value);
+        void add_PageColorChanged(IPageEvents_PageColorChangedEventHandler value);
+        void remove_PageColorChanged(IPageEvents_PageColorChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Controls.IPageLayoutControlEvents), typeof(IPageLayoutControlEvents_EventProvider))]
@@ -399,8 +399,8 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IRasterDataManagementEvents_Event
     {
-        void add_OnEvent(IRasterDataManagementEvents_OnEventEventHandler handler);
-        void remove_OnEvent(IRasterDataManagementEvents_OnEventEventHandler handler);
+        void add_OnEvent(IRasterDataManagementEvents_OnEventEventHandler value);
+        void remove_OnEvent(IRasterDataManagementEvents_OnEventEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.DataSourcesRaster.IRasterStatus2), typeof(IRasterStatus2_EventProvider))]
@@ -419,12 +419,12 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IRasterStatusEvent2_Event
     {
-        void add_Title(IRasterStatusEvent2_TitleEventHandler eventHandler);
-        void remove_Title(IRasterStatusEvent2_TitleEventHandler eventHandler);
-        void add_Message(IRasterStatusEvent2_MessageEventHandler eventHandler);
-        void remove_Message(IRasterStatusEvent2_MessageEventHandler eventHandler);
-        void add_Continue(IRasterStatusEvent2_ContinueEventHandler eventHandler);
-        void remove_Continue(IRasterStatusEvent2_ContinueEventHandler eventHandler);
+        void add_Title(IRasterStatusEvent2_TitleEventHandler value);
+        void remove_Title(IRasterStatusEvent2_TitleEventHandler value);
+        void add_Message(IRasterStatusEvent2_MessageEventHandler value);
+        void remove_Message(IRasterStatusEvent2_MessageEventHandler value);
+        void add_Continue(IRasterStatusEvent2_ContinueEventHandler value);
+        void remove_Continue(IRasterStatusEvent2_ContinueEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.DataSourcesRaster.IRasterStatusEvent), typeof(IRasterStatusEvent_EventProvider))]
@@ -443,12 +443,12 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IRasterStatus_Event
     {
-        void add_FireStart(IRasterStatus_FireStartEventHandler handler);
-        void remove_FireStart(IRasterStatus_FireStartEventHandler handler);
-        void add_FireStep(IRasterStatus_FireStepEventHandler handler);
-        void remove_FireStep(IRasterStatus_FireStepEventHandler handler);
-        void add_FireStop(IRasterStatus_FireStopEventHandler handler);
-        void remove_FireStop(IRasterStatus_FireStopEventHandler handler);
+        void add_FireStart(IRasterStatus_FireStartEventHandler value);
+        void remove_FireStart(IRasterStatus_FireStartEventHandler value);
+        void add_FireStep(IRasterStatus_FireStepEventHandler value);
+        void remove_FireStep(IRasterStatus_FireStepEventHandler value);
+        void add_FireStop(IRasterStatus_FireStopEventHandler value);
+        void remove_FireStop(IRasterStatus_FireStopEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Carto.IRealTimeFeedEvents), typeof(IRealTimeFeedEvents_EventProvider))]
@@ -477,52 +477,52 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IRealTimeFeedManagerEvents_Event
     {
-        void add_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler);
-        void remove_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler handler);
-        void add_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler);
-        void remove_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler handler);
-        void add_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler);
-        void remove_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler handler);
-        void add_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler);
-        void remove_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler handler);
-        void add_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler);
-        void remove_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler handler);
-        void add_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler);
-        void remove_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler handler);
-        void add_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler);
-        void remove_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler handler);
-        void add_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler);
-        void remove_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler handler);
-        void add_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler);
-        void remove_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler handler);
+        void add_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler value);
+        void remove_RealTimeFeedChanged(IRealTimeFeedManagerEvents_RealTimeFeedChangedEventHandler value);
+        void add_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler value);
+        void remove_PositionUpdated(IRealTimeFeedManagerEvents_PositionUpdatedEventHandler value);
+        void add_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler value);
+        void remove_MagneticVarianceUpdated(IRealTimeFeedManagerEvents_MagneticVarianceUpdatedEventHandler value);
+        void add_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler value);
+        void remove_GroundCourseUpdated(IRealTimeFeedManagerEvents_GroundCourseUpdatedEventHandler value);
+        void add_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler value);
+        void remove_DopInfoUpdated(IRealTimeFeedManagerEvents_DopInfoUpdatedEventHandler value);
+        void add_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler value);
+        void remove_SatelliteInfoUpdated(IRealTimeFeedManagerEvents_SatelliteInfoUpdatedEventHandler value);
+        void add_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler value);
+        void remove_DateTimeUpdated(IRealTimeFeedManagerEvents_DateTimeUpdatedEventHandler value);
+        void add_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler value);
+        void remove_DgpsInfoUpdated(IRealTimeFeedManagerEvents_DgpsInfoUpdatedEventHandler value);
+        void add_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler value);
+        void remove_ConnectionStatusUpdated(IRealTimeFeedManagerEvents_ConnectionStatusUpdatedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IRelationshipClassEvents), typeof(IRelationshipClassEvents_EventProvider))]
     [ComVisible(false)]
     public interface IRelationshipClassEvents_Event
     {
-        void add_OnCreate(IRelationshipClassEvents_OnCreateEventHandler handler);
-        void remove_OnCreate(IRelationshipClassEvents_OnCreateEventHandler handler);
-        void add_OnDelete(IRelationshipClassEvents_OnDeleteEventHandler handler);
-        void remove_OnDelete(IRelationshipClassEvents_OnDeleteEventHandler handler);
-        void add_OnChange(IRelationshipClassEvents_OnChangeEventHandler handler);
-        void remove_OnChange(IRelationshipClassEvents_OnChangeEventHandler handler);
+        void add_OnCreate(IRelationshipClassEvents_OnCreateEventHandler value);
+        void remove_OnCreate(IRelationshipClassEvents_OnCreateEventHandler value);
+        void add_OnDelete(IRelationshipClassEvents_OnDeleteEventHandler value);
+        void remove_OnDelete(IRelationshipClassEvents_OnDeleteEventHandler value);
+        void add_OnChange(IRelationshipClassEvents_OnChangeEventHandler value);
+        void remove_OnChange(IRelationshipClassEvents_OnChangeEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IRepairConnectivityProgressEvents), typeof(IRepairConnectivityProgressEvents_EventProvider))]
     [ComVisible(false)]
     public interface IRepairConnectivityProgressEvents_Event
     {
-        void add_PutMessage(IRepairConnectivityProgressEvents_PutMessageEventHandler handler);
-        void remove_PutMessage(IRepairConnectivityProgressEvents_PutMessageEventHandler handler);
-        void add_MaxFeatures(IRepairConnectivityProgressEvents_MaxFeaturesEventHandler handler);
-        void remove_MaxFeatures(IRepairConnectivityProgressEvents_MaxFeaturesEventHandler handler);
-        void add_StepValue(IRepairConnectivityProgressEvents_StepValueEventHandler handler);
-        void remove_StepValue(IRepairConnectivityProgressEvents_StepValueEventHandler handler);
-        void add_Step(IRepairConnectivityProgressEvents_StepEventHandler handler);
-        void remove_Step(IRepairConnectivityProgressEvents_StepEventHandler handler);
-        void add_IsCancelled(IRepairConnectivityProgressEvents_IsCancelledEventHandler handler);
-        void remove_IsCancelled(IRepairConnectivityProgressEvents_IsCancelledEventHandler handler);
+        void add_PutMessage(IRepairConnectivityProgressEvents_PutMessageEventHandler value);
+        void remove_PutMessage(IRepairConnectivityProgressEvents_PutMessageEventHandler value);
+        void add_MaxFeatures(IRepairConnectivityProgressEvents_MaxFeaturesEventHandler value);
+        void remove_MaxFeatures(IRepairConnectivityProgressEvents_MaxFeaturesEventHandler value);
+        void add_StepValue(IRepairConnectivityProgressEvents_StepValueEventHandler value);
+        void remove_StepValue(IRepairConnectivityProgressEvents_StepValueEventHandler value);
+        void add_Step(IRepairConnectivityProgressEvents_StepEventHandler value);
+        void remove_Step(IRepairConnectivityProgressEvents_StepEventHandler value);
+        void add_IsCancelled(IRepairConnectivityProgressEvents_IsCancelledEventHandler value);
+        void remove_IsCancelled(IRepairConnectivityProgressEvents_IsCancelledEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.GeoDatabaseDistributed.IReplicaProgress), typeof(IReplicaProgress_EventProvider))]
@@ -557,44 +557,44 @@ namespace gardaLor
     [ComVisible(false)]
     public interface ISceneGraphEventsDisp_Event
     {
-        void add_ActiveViewerChanged(ISceneGraphEventsDisp_ActiveViewerChangedEventHandler eventHandler);
-        void remove_ActiveViewerChanged(ISceneGraphEventsDisp_ActiveViewerChangedEventHandler eventHandler);
-        void add_ViewerAdded(ISceneGraphEventsDisp_ViewerAddedEventHandler eventHandler);
-        void remove_ViewerAdded(ISceneGraphEventsDisp_ViewerAddedEventHandler eventHandler);
-        void add_ViewerRemoved(ISceneGraphEventsDisp_ViewerRemovedEventHandler eventHandler);
-        void remove_ViewerRemoved(ISceneGraphEventsDisp_ViewerRemovedEventHandler eventHandler);
-        void add_InteractionStopped(ISceneGraphEventsDisp_InteractionStoppedEventHandler eventHandler);
-        void remove_InteractionStopped(ISceneGraphEventsDisp_InteractionStoppedEventHandler eventHandler);
-        void add_RecordingStarted(ISceneGraphEventsDisp_RecordingStartedEventHandler eventHandler);
-        void remove_RecordingStarted(ISceneGraphEventsDisp_RecordingStartedEventHandler eventHandler);
-        void add_RecordingStopped(ISceneGraphEventsDisp_RecordingStoppedEventHandler eventHandler);
-        void remove_RecordingStopped(ISceneGraphEventsDisp_RecordingStoppedEventHandler eventHandler);
-        void add_BeforeDraw(ISceneGraphEventsDisp_BeforeDrawEventHandler eventHandler);
-        void remove_BeforeDraw(ISceneGraphEventsDisp_BeforeDrawEventHandler eventHandler);
-        void add_AfterDraw(ISceneGraphEventsDisp_AfterDrawEventHandler eventHandler);
-        void remove_AfterDraw(ISceneGraphEventsDisp_AfterDrawEventHandler eventHandler);
+        void add_ActiveViewerChanged(ISceneGraphEventsDisp_ActiveViewerChangedEventHandler value);
+        void remove_ActiveViewerChanged(ISceneGraphEventsDisp_ActiveViewerChangedEventHandler value);
+        void add_ViewerAdded(ISceneGraphEventsDisp_ViewerAddedEventHandler value);
+        void remove_ViewerAdded(ISceneGraphEventsDisp_ViewerAddedEventHandler value);
+        void add_ViewerRemoved(ISceneGraphEventsDisp_ViewerRemovedEventHandler value);
+        void remove_ViewerRemoved(ISceneGraphEventsDisp_ViewerRemovedEventHandler value);
+        void add_InteractionStopped(ISceneGraphEventsDisp_InteractionStoppedEventHandler value);
+        void remove_InteractionStopped(ISceneGraphEventsDisp_InteractionStoppedEventHandler value);
+        void add_RecordingStarted(ISceneGraphEventsDisp_RecordingStartedEventHandler value);
+        void remove_RecordingStarted(ISceneGraphEventsDisp_RecordingStartedEventHandler value);
+        void add_RecordingStopped(ISceneGraphEventsDisp_RecordingStoppedEventHandler value);
+        void remove_RecordingStopped(ISceneGraphEventsDisp_RecordingStoppedEventHandler value);
+        void add_BeforeDraw(ISceneGraphEventsDisp_BeforeDrawEventHandler value);
+        void remove_BeforeDraw(ISceneGraphEventsDisp_BeforeDrawEventHandler value);
+        void add_AfterDraw(ISceneGraphEventsDisp_AfterDrawEventHandler value);
+        void remove_AfterDraw(ISceneGraphEventsDisp_AfterDrawEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Analyst3D.ISceneGraphEvents), typeof(ISceneGraphEvents_EventProvider))]
     [ComVisible(false)]
     public interface ISceneGraphEvents_Event
     {
-        void add_ActiveViewerChanged(ISceneGraphEvents_ActiveViewerChangedEventHandler handler);
-        void remove_ActiveViewerChanged(ISceneGraphEvents_ActiveViewerChangedEventHandler handler);
-        void add_ViewerAdded(ISceneGraphEvents_ViewerAddedEventHandler handler);
-        void remove_ViewerAdded(ISceneGraphEvents_ViewerAddedEventHandler handler);
-        void add_ViewerRemoved(ISceneGraphEvents_ViewerRemovedEventHandler handler);
-        void remove_ViewerRemoved(ISceneGraphEvents_ViewerRemovedEventHandler handler);
-        void add_InteractionStopped(ISceneGraphEvents_InteractionStoppedEventHandler handler);
-        void remove_InteractionStopped(ISceneGraphEvents_InteractionStoppedEventHandler handler);
-        void add_RecordingStarted(ISceneGraphEvents_RecordingStartedEventHandler handler);
-        void remove_RecordingStarted(ISceneGraphEvents_RecordingStartedEventHandler handler);
-        void add_RecordingStopped(ISceneGraphEvents_RecordingStoppedEventHandler handler);
-        void remove_RecordingStopped(ISceneGraphEvents_RecordingStoppedEventHandler handler);
-        void add_BeforeDraw(ISceneGraphEvents_BeforeDrawEventHandler handler);
-        void remove_BeforeDraw(ISceneGraphEvents_BeforeDrawEventHandler handler);
-        void add_AfterDraw(ISceneGraphEvents_AfterDrawEventHandler handler);
-        void remove_AfterDraw(ISceneGraphEvents_AfterDrawEventHandler handler);
+        void add_ActiveViewerChanged(ISceneGraphEvents_ActiveViewerChangedEventHandler value);
+        void remove_ActiveViewerChanged(ISceneGraphEvents_ActiveViewerChangedEventHandler value);
+        void add_ViewerAdded(ISceneGraphEvents_ViewerAddedEventHandler value);
+        void remove_ViewerAdded(ISceneGraphEvents_ViewerAddedEventHandler value);
+        void add_ViewerRemoved(ISceneGraphEvents_ViewerRemovedEventHandler value);
+        void remove_ViewerRemoved(ISceneGraphEvents_ViewerRemovedEventHandler value);
+        void add_InteractionStopped(ISceneGraphEvents_InteractionStoppedEventHandler value);
+        void remove_InteractionStopped(ISceneGraphEvents_InteractionStoppedEventHandler value);
+        void add_RecordingStarted(ISceneGraphEvents_RecordingStartedEventHandler value);
+        void remove_RecordingStarted(ISceneGraphEvents_RecordingStartedEventHandler value);
+        void add_RecordingStopped(ISceneGraphEvents_RecordingStoppedEventHandler value);
+        void remove_RecordingStopped(ISceneGraphEvents_RecordingStoppedEventHandler value);
+        void add_BeforeDraw(ISceneGraphEvents_BeforeDrawEventHandler value);
+        void remove_BeforeDraw(ISceneGraphEvents_BeforeDrawEventHandler value);
+        void add_AfterDraw(ISceneGraphEvents_AfterDrawEventHandler value);
+        void remove_AfterDraw(ISceneGraphEvents_AfterDrawEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Analyst3D.ISceneRendererEvents), typeof(ISceneRendererEvents_EventProvider))]
@@ -609,8 +609,8 @@ namespace gardaLor
     [ComVisible(false)]
     public interface ISelectionEvents_Event
     {
-        void add_SelectionChanged(ISelectionEvents_SelectionChangedEventHandler EventSink);
-        void remove_SelectionChanged(ISelectionEvents_SelectionChangedEventHandler EventSink);
+        void add_SelectionChanged(ISelectionEvents_SelectionChangedEventHandler value);
+        void remove_SelectionChanged(ISelectionEvents_SelectionChangedEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Controls.ITOCBuddyEvents), typeof(ITOCBuddyEvents_EventProvider))]
@@ -671,8 +671,8 @@ namespace gardaLor
     [ComVisible(false)]
     public interface ITopologyClassEvents_Event
     {
-        void add_OnValidate(ITopologyClassEvents_OnValidateEventHandler handler);
-        void remove_OnValidate(ITopologyClassEvents_OnValidateEventHandler handler);
+        void add_OnValidate(ITopologyClassEvents_OnValidateEventHandler value);
+        void remove_OnValidate(ITopologyClassEvents_OnValidateEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Display.ITransformEvents), typeof(ITransformEvents_EventProvider))]
@@ -711,42 +711,42 @@ namespace gardaLor
     [ComVisible(false)]
     public interface IWMSClientEvents_Event
     {
-        void add_WMSRequest(IWMSClientEvents_WMSRequestEventHandler handler);
-        void remove_WMSRequest(IWMSClientEvents_WMSRequestEventHandler handler);
-        void add_WMSException(IWMSClientEvents_WMSExceptionEventHandler handler);
-        void remove_WMSException(IWMSClientEvents_WMSExceptionEventHandler handler);
+        void add_WMSRequest(IWMSClientEvents_WMSRequestEventHandler value);
+        void remove_WMSRequest(IWMSClientEvents_WMSRequestEventHandler value);
+        void add_WMSException(IWMSClientEvents_WMSExceptionEventHandler value);
+        void remove_WMSException(IWMSClientEvents_WMSExceptionEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IWorkspaceEditEvents), typeof(IWorkspaceEditEvents_EventProvider))]
     [ComVisible(false)]
     public interface IWorkspaceEditEvents_Event
     {
-        void add_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler handler);
-        void remove_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler handler);
-        void add_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler handler);
-        void remove_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler handler);
-        void add_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler handler);
-        void remove_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler handler);
-        void add_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler handler);
-        void remove_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler handler);
-        void add_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler handler);
-        void remove_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler handler);
-        void add_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler handler);
-        void remove_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler handler);
-        void add_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler handler);
-        void remove_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler handler);
+        void add_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler value);
+        void remove_OnStartEditing(IWorkspaceEditEvents_OnStartEditingEventHandler value);
+        void add_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler value);
+        void remove_OnStopEditing(IWorkspaceEditEvents_OnStopEditingEventHandler value);
+        void add_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler value);
+        void remove_OnStartEditOperation(IWorkspaceEditEvents_OnStartEditOperationEventHandler value);
+        void add_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler value);
+        void remove_OnAbortEditOperation(IWorkspaceEditEvents_OnAbortEditOperationEventHandler value);
+        void add_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler value);
+        void remove_OnStopEditOperation(IWorkspaceEditEvents_OnStopEditOperationEventHandler value);
+        void add_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler value);
+        void remove_OnUndoEditOperation(IWorkspaceEditEvents_OnUndoEditOperationEventHandler value);
+        void add_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler value);
+        void remove_OnRedoEditOperation(IWorkspaceEditEvents_OnRedoEditOperationEventHandler value);
     }
 
     [ComEventInterface(typeof(ESRI.ArcGIS.Geodatabase.IWorkspaceEvents), typeof(IWorkspaceEvents_EventProvider))]
     [ComVisible(false)]
     public interface IWorkspaceEvents_Event
     {
-        void add_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler EventSink);
-        void remove_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler EventSink);
-        void add_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler EventSink);
-        void remove_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler EventSink);
-        void add_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler EventSink);
-        void remove_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler EventSink);
+        void add_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler value);
+        void remove_OnCreateDataset(IWorkspaceEvents_OnCreateDatasetEventHandler value);
+        void add_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler value);
+        void remove_OnRenameDataset(IWorkspaceEvents_OnRenameDatasetEventHandler value);
+        void add_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler value);
+        void remove_OnDeleteDataset(IWorkspaceEvents_OnDeleteDatasetEventHandler value);
     }
 
     [ComVisible(false)]
