@@ -1,6 +1,5 @@
-// Stand-in for the host library's ESRI.ArcGIS.esriSystem types that part 003 names: the event interfaces
-// its sink helpers implement, as they implement them, with the interface ID their providers look up,
-// and the types those events pass (members only where 003 calls them).
+// Stand-in for the host library's ESRI.ArcGIS.esriSystem types that part 003's events pass (members only where 003
+// calls them).
 namespace ESRI.ArcGIS.esriSystem
 {
     public partial interface UID { }
