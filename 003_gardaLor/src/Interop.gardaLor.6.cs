@@ -174,6 +174,14 @@ namespace gardaLor
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         void AppendErrorText([MarshalAs(UnmanagedType.BStr)] string ErrorText);
+        
+        bool Visible
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
     }
     
     /// <summary>

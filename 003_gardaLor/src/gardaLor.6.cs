@@ -71,6 +71,13 @@ namespace gardaLor
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void AppendErrorText([MarshalAs(UnmanagedType.BStr)] string ErrorText);
+        public virtual extern bool Visible
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
     }
 
     /// <summary>
