@@ -1,9 +1,6 @@
 namespace ESRI.ArcGIS.ArcCatalog
 {
-    using ESRI.ArcGIS.Catalog;
-    using ESRI.ArcGIS.CatalogUI;
     using ESRI.ArcGIS.Framework;
-    using ESRI.ArcGIS.Geometry;
     using System;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
@@ -20,11 +17,11 @@ namespace ESRI.ArcGIS.ArcCatalog
         [MethodImpl(MethodImplOptions.InternalCall)]
         void ActiveViewChanged();
         /// <summary>
-        /// Reports whether the menu was handled through an out parameter, whereas the dispatch form
+        /// Reports whether the menu was handled through a ref parameter, whereas the dispatch form
         /// returns it.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
-        void OnContextMenu([In] int x, [In] int y, out bool handled);
+        void OnContextMenu([In] int x, [In] int y, ref bool handled);
         [MethodImpl(MethodImplOptions.InternalCall)]
         void NewDocument();
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -90,4 +87,46 @@ namespace ESRI.ArcGIS.ArcCatalog
 
     [ComVisible(false)]
     public delegate void IGxDocumentEvents_OpenDocumentEventHandler();
+
+    [ComVisible(false)]
+    public delegate void IApplicationStatusEvents_InitializedEventHandler();
+
+    [ComEventInterface(typeof(IApplicationStatusEvents), typeof(IApplicationStatusEvents_EventProvider)), ComVisible(false)]
+    public interface IApplicationStatusEvents_Event
+    {
+        void add_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1);
+        void remove_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1);
+    }
+
+    [ComEventInterface(typeof(IGxDocumentEvents), typeof(IGxDocumentEvents_EventProvider)), ComVisible(false)]
+    public interface IGxDocumentEvents_Event
+    {
+        void add_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler A_1);
+        void remove_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler A_1);
+        void add_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler A_1);
+        void remove_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler A_1);
+        void add_NewDocument(IGxDocumentEvents_NewDocumentEventHandler A_1);
+        void remove_NewDocument(IGxDocumentEvents_NewDocumentEventHandler A_1);
+        void add_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler A_1);
+        void remove_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler A_1);
+        void add_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler A_1);
+        void remove_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler A_1);
+    }
+
+    [ComEventInterface(typeof(IGxDocumentEventsDisp), typeof(IGxDocumentEventsDisp_EventProvider)), ComVisible(false)]
+    public interface IGxDocumentEventsDisp_Event
+    {
+        void add_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1);
+        void remove_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1);
+        void add_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler A_1);
+        void remove_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler A_1);
+        void add_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler A_1);
+        void remove_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler A_1);
+        void add_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler A_1);
+        void remove_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler A_1);
+        void add_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler A_1);
+        void remove_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler A_1);
+        void add_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler A_1);
+        void remove_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler A_1);
+    }
 }
