@@ -6,6 +6,9 @@ set -e
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
+# Every project of the build; test projects are found under tests/.
+PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj
+001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj"
 
 install() {
     local need=()
@@ -19,7 +22,7 @@ install() {
 }
 
 build() {
-    for p in stubs/*/*.csproj */src/*.*proj; do
+    for p in $PROJECTS; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
 }
