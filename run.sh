@@ -12,6 +12,7 @@ install() {
     command -v mono >/dev/null || need+=(mono-complete)
     command -v Xvfb >/dev/null || need+=(xvfb)
     command -v xauth >/dev/null || need+=(xauth)
+    command -v python3 >/dev/null || need+=(python3)
     if [ ${#need[@]} -gt 0 ]; then
         apt-get update -qq
         DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
@@ -32,7 +33,14 @@ display() {
     fi
 }
 
+# The web stand-in answers the add-in's http addresses (search server, update page) as its proxy.
+web() {
+    export WEB_PORT=${WEB_PORT:-8642} http_proxy=http://127.0.0.1:${WEB_PORT:-8642} no_proxy=localhost,127.0.0.1
+    stubs/web/server.sh start
+}
+
 stop_services() {
+    stubs/web/server.sh stop
     [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
 }
 
@@ -42,6 +50,7 @@ test)
     build
     display
     trap stop_services EXIT
+    web
     fail=0
     for p in tests/*/*.*proj; do
         dotnet test "$p" -nologo || fail=1
@@ -52,6 +61,8 @@ start)
     shift
     install
     build
+    trap stop_services EXIT
+    web
     echo "The host stand-in comes with part 002 (not built yet)." >&2
     exit 1
     ;;
