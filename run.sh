@@ -8,7 +8,8 @@ ROOT=$PWD
 export MONO_IOMAP=all
 # Every project of the build; test projects are found under tests/.
 PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj
-001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj"
+001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj
+003_gardaLor/src/gardaLor.csproj"
 
 install() {
     local need=()

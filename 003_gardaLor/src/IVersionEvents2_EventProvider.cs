@@ -1,81 +1,9 @@
 using System;
 using System.Runtime.InteropServices;
 using System.Collections;
-using ESRI.ArcGIS;
-using ESRI.ArcGIS.Geodatabase;
 
 namespace gardaLor
 {
-	#region Define EventProvider Helper Sink Class, IVersionEvents2_SinkHelper
-	/// <summary>
-	/// Sink object handed to the COM source through Advise. Each instance carries exactly one
-	/// non-null delegate, set by the add_ method that created it, so each subscription gets its own
-	/// connection and cookie.
-	/// </summary>
-	[
-		ClassInterface(ClassInterfaceType.None),
-		TypeLibType(TypeLibTypeFlags.FHidden)
-	]
-  public sealed class IVersionEvents2_SinkHelper : IVersionEvents2
-	{
-    /// <summary>
-    /// Only one of these four fields is set per instance; the others stay null and their firing
-    /// methods do nothing.
-    /// </summary>
-    public IVersionEvents2_OnArchiveUpdatedEventHandler m_OnArchiveUpdatedDelegate;
-    public IVersionEvents2_OnBeginReconcileEventHandler m_OnBeginReconcileDelegate;
-    public IVersionEvents2_OnPostEventHandler m_OnPostDelegate;
-    public IVersionEvents2_OnDeleteVersionEventHandler m_OnDeleteVersionDelegate;
-		
-    /// <summary>
-    /// Cookie returned by Advise, kept so the matching remove_ call can pass it to Unadvise.
-    /// </summary>
-    public int m_dwCookie;
-
-		#region Event Firing Methods for IVersionEvents2_SinkHelper
-    /// <summary>
-    /// Called by the COM source. The null check lets a sink created for another event ignore this
-    /// one.
-    /// </summary>
-    public void OnArchiveUpdated() 
-    {
-      if (m_OnArchiveUpdatedDelegate != null) 
-      {
-        m_OnArchiveUpdatedDelegate();
-			} 
-    }
-
-    public void OnBeginReconcile() 
-    {
-      if (m_OnBeginReconcileDelegate != null) 
-      {
-        m_OnBeginReconcileDelegate();
-			} 
-    }
-
-    /// <summary>
-    /// targetVer is passed to the handler unchanged.
-    /// </summary>
-    public void OnPost(int targetVer) 
-    {
-      if (m_OnPostDelegate != null) 
-      {
-        m_OnPostDelegate(targetVer);
-			} 
-    }
-
-    public void OnDeleteVersion(int Ver) 
-    {
-      if (m_OnDeleteVersionDelegate != null) 
-      {
-        m_OnDeleteVersionDelegate(Ver);
-			} 
-    }
-
-		#endregion
-	}
-	#endregion
-
 	#region Define EventProvider class to implement IVersionEvents as events
 	/// <summary>
 	/// Exposes the COM event interface as .NET add_/remove_ pairs. The connection point is found

@@ -4,7 +4,6 @@ namespace gardaLor
     using System.Collections;
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
-    using ESRI.ArcGIS.Carto;
     using ESRI.ArcGIS.Display;
     using ESRI.ArcGIS.NetworkAnalyst;
     
@@ -1014,81 +1013,6 @@ namespace gardaLor
         {
             this.Cleanup();
             GC.SuppressFinalize(this);
-        }
-    }
-    
-    /// <summary>
-    /// This is the COM sink for page-layout events. Callbacks take no arguments, and only the
-    /// delegate of the event the helper was created for is set.
-    /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
-    [ClassInterface(ClassInterfaceType.None)]
-    public sealed class IPageEvents_SinkHelper : ESRI.ArcGIS.Carto.IPageEvents
-    {
-        
-        public IPageEvents_PageUnitsChangedEventHandler m_PageUnitsChangedDelegate;
-
-        public IPageEvents_PageSizeChangedEventHandler m_PageSizeChangedDelegate;
-
-        public IPageEvents_PageMarginsChangedEventHandler m_PageMarginsChangedDelegate;
-
-        public IPageEvents_PageColorChangedEventHandler m_PageColorChangedDelegate;
-
-        /// <summary>
-        /// Zero until the owning provider stores the cookie returned by Advise.
-        /// </summary>
-        public int m_dwCookie;
-        
-        /// <summary>
-        /// Ignored when this helper was created for a different page event.
-        /// </summary>
-        public void PageUnitsChanged()
-        {
-            if ((m_PageUnitsChangedDelegate != null))
-            {
-                this.m_PageUnitsChangedDelegate();
-                return;
-            }
-        }
-        
-        public void PageSizeChanged()
-        {
-            if ((this.m_PageSizeChangedDelegate != null))
-            {
-                this.m_PageSizeChangedDelegate();
-                return;
-            }
-        }
-        
-        public void PageMarginsChanged()
-        {
-            if ((this.m_PageMarginsChangedDelegate != null))
-            {
-                this.m_PageMarginsChangedDelegate();
-                return;
-            }
-        }
-        
-        public void PageColorChanged()
-        {
-            if ((this.m_PageColorChangedDelegate != null))
-            {
-                this.m_PageColorChangedDelegate();
-                return;
-            }
-        }
-        
-        /// <summary>
-        /// Everything starts unset, and the provider fills in one delegate and the cookie after
-        /// Advise.
-        /// </summary>
-        internal IPageEvents_SinkHelper()
-        {
-            this.m_dwCookie = 0;
-            this.m_PageUnitsChangedDelegate = null;
-            this.m_PageSizeChangedDelegate = null;
-            this.m_PageMarginsChangedDelegate = null;
-            this.m_PageColorChangedDelegate = null;
         }
     }
 }
