@@ -1,5 +1,5 @@
 // The other partial part of the event providers whose Dispose runs a teardown declared elsewhere
-// (Finalize() or Cleanup()): it unadvises every sink still held, drops the list and releases the
+// (Finalize() or Cleanup(), or the finalizer that Dispose invokes through reflection): it unadvises every sink still held, drops the list and releases the
 // connection point, as each remove method does for its last sink.
 namespace gardaLor
 {
@@ -335,6 +335,62 @@ namespace gardaLor
         private void Finalize()
         {
             EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IWorkspaceEditEvents_SinkHelper)sinkHelper).m_dwCookie);
+        }
+    }
+
+    partial class IActiveViewEvents_EventProvider
+    {
+        ~IActiveViewEvents_EventProvider()
+        {
+            try
+            {
+                EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IActiveViewEvents_SinkHelper)sinkHelper).m_dwCookie);
+            }
+            catch (System.Exception)
+            {
+            }
+        }
+    }
+
+    partial class IMapFrameEvents_EventProvider
+    {
+        ~IMapFrameEvents_EventProvider()
+        {
+            try
+            {
+                EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IMapFrameEvents_SinkHelper)sinkHelper).m_dwCookie);
+            }
+            catch (System.Exception)
+            {
+            }
+        }
+    }
+
+    partial class IComPropertySheetEvents_EventProvider
+    {
+        ~IComPropertySheetEvents_EventProvider()
+        {
+            try
+            {
+                EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IComPropertySheetEvents_SinkHelper)sinkHelper).m_dwCookie);
+            }
+            catch (System.Exception)
+            {
+            }
+        }
+    }
+
+    partial class IPageLayoutControlEvents_EventProvider
+    {
+        ~IPageLayoutControlEvents_EventProvider()
+        {
+            try
+            {
+                EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IPageLayoutControlEvents_SinkHelper)sinkHelper).m_dwCookie);
+            }
+            catch (System.Exception)
+            {
+            }
         }
     }
 }

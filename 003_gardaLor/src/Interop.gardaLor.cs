@@ -14,7 +14,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IActiveViewEvents.
 	/// </summary>
-	internal sealed class IActiveViewEvents_EventProvider : IActiveViewEvents_Event, IDisposable
+	internal sealed partial class IActiveViewEvents_EventProvider : IActiveViewEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
@@ -786,7 +786,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IMapFrameEvents.
 	/// </summary>
-	internal sealed class IMapFrameEvents_EventProvider : IMapFrameEvents_Event, IDisposable
+	internal sealed partial class IMapFrameEvents_EventProvider : IMapFrameEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
@@ -943,7 +943,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IComPropertySheetEvents.
 	/// </summary>
-	internal sealed class IComPropertySheetEvents_EventProvider : IComPropertySheetEvents_Event, IDisposable
+	internal sealed partial class IComPropertySheetEvents_EventProvider : IComPropertySheetEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;

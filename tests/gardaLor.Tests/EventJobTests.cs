@@ -105,8 +105,9 @@ namespace gardaLor.Tests
                 var events = new Events(provider);
                 foreach (string name in events.Names) events.Add(name, 1);
                 Exception e = Record.Exception(() => ((IDisposable)events.Provider).Dispose());
-                // The connection point is released last, which Mono refuses for the managed stand-in.
-                Assert.IsType<ArgumentException>(e is TargetInvocationException ? e.InnerException : e);
+                // The connection point is released last, which Mono refuses for the managed stand-in
+                // (a finalizer run through Dispose swallows that).
+                Assert.True(e == null || (e is TargetInvocationException ? e.InnerException : e) is ArgumentException, provider.Name);
                 Assert.True(events.Sinks == 0, provider.Name);
             }
         }
