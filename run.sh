@@ -6,12 +6,19 @@ set -e
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
+# Every project of the build; test projects are found under tests/.
+PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj
+001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj
+003_gardaLor/src/gardaLor.csproj
+002_SolbeNix/src/SolbeNix.vbproj
+stubs/ArcMap/ArcMap.csproj"
 
 install() {
     local need=()
     command -v mono >/dev/null || need+=(mono-complete)
     command -v Xvfb >/dev/null || need+=(xvfb)
     command -v xauth >/dev/null || need+=(xauth)
+    command -v python3 >/dev/null || need+=(python3)
     command -v gcc >/dev/null || need+=(gcc)
     command -v make >/dev/null || need+=(make)
     if [ ${#need[@]} -gt 0 ]; then
@@ -20,11 +27,10 @@ install() {
     fi
 }
 
+# Builds the projects named (default: all) and the native stand-ins.
 build() {
     make -s -C stubs/native
-    local projects=("$@")
-    [ $# -gt 0 ] || projects=(stubs/*/*.csproj */src/*.*proj)
-    for p in "${projects[@]}"; do
+    for p in ${*:-$PROJECTS}; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
 }
@@ -37,7 +43,14 @@ display() {
     fi
 }
 
+# The web stand-in answers the add-in's http addresses (search server, update page) as its proxy.
+web() {
+    export WEB_PORT=${WEB_PORT:-8642} http_proxy=http://127.0.0.1:${WEB_PORT:-8642} no_proxy=localhost,127.0.0.1
+    stubs/web/server.sh start
+}
+
 stop_services() {
+    stubs/web/server.sh stop
     [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
 }
 
@@ -47,6 +60,7 @@ test)
     build
     display
     trap stop_services EXIT
+    web
     fail=0
     for p in tests/*/*.*proj; do
         dotnet test "$p" -nologo || fail=1
@@ -59,6 +73,7 @@ start)
     build stubs/ArcMap/ArcMap.csproj
     display
     trap stop_services EXIT
+    web
     mono stubs/ArcMap/bin/Debug/net48/ArcMap.exe "$@"
     ;;
 *)
