@@ -1,6 +1,6 @@
 // Stand-in for the host library's geometry types (ESRI.ArcGIS.Geometry): envelopes, points and
-// spatial references. The projection engine (SpatialReferenceEnvironment and Project) is plain
-// here: it throws until a working projection stands behind it.
+// spatial references. The projection engine (SpatialReferenceEnvironment and Project) is in
+// Geometry/Projection.cs.
 namespace ESRI.ArcGIS.Geometry
 {
     using System;
@@ -57,27 +57,9 @@ namespace ESRI.ArcGIS.Geometry
         public double X { get; set; }
         public double Y { get; set; }
         public ISpatialReference SpatialReference { get; set; }
-
-        public void Project(ISpatialReference newReferenceSystem)
-        {
-            throw new NotImplementedException("Projection is not available in this stand-in.");
-        }
     }
 
     public partial class PointClass : Point
     {
-    }
-
-    public partial class SpatialReferenceEnvironment : ISpatialReferenceFactory
-    {
-        public IGeographicCoordinateSystem CreateGeographicCoordinateSystem(int gcsType)
-        {
-            throw new NotImplementedException("Projection is not available in this stand-in.");
-        }
-
-        public IProjectedCoordinateSystem CreateProjectedCoordinateSystem(int pcsType)
-        {
-            throw new NotImplementedException("Projection is not available in this stand-in.");
-        }
     }
 }
