@@ -32,8 +32,15 @@ display() {
     fi
 }
 
+sde() {
+    set -a; . stubs/sde/login.env; set +a
+    stubs/sde/server.sh start
+    SDE=1
+}
+
 stop_services() {
     [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
+    [ -n "$SDE" ] && stubs/sde/server.sh stop || true
 }
 
 case "$1" in
@@ -42,6 +49,7 @@ test)
     build
     display
     trap stop_services EXIT
+    sde
     fail=0
     for p in tests/*/*.*proj; do
         dotnet test "$p" -nologo || fail=1
@@ -52,6 +60,8 @@ start)
     shift
     install
     build
+    trap stop_services EXIT
+    sde
     echo "The host stand-in comes with part 002 (not built yet)." >&2
     exit 1
     ;;
