@@ -189,7 +189,7 @@ Public Class frmResults
         Dim tmpTheLOG_HOURShortInteger As Short
 
         If GlobalVars.FormfrmBasic Is Nothing Then GlobalVars.FormfrmBasic = New FrmBasic
-        myThisFeatureWorkspaceStats = GlobalVars.FormfrmBasic.openSDEWorkspaceGIS_STATS
+        myThisFeatureWorkspaceStats = GlobalVars.openSDEWorkspaceGIS_STATS
         myQueryDefStats = myThisFeatureWorkspaceStats.CreateQueryDef
         With myQueryDefStats
             .SubFields = "*"
