@@ -14,6 +14,7 @@ install() {
     command -v xauth >/dev/null || need+=(xauth)
     command -v gcc >/dev/null || need+=(gcc)
     command -v make >/dev/null || need+=(make)
+    command -v python3 >/dev/null || need+=(python3)
     if [ ${#need[@]} -gt 0 ]; then
         apt-get update -qq
         DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
@@ -41,7 +42,14 @@ sde() {
     SDE=1
 }
 
+# The web stand-in answers the add-in's http addresses (search server, update page) as its proxy.
+web() {
+    export WEB_PORT=${WEB_PORT:-8642} http_proxy=http://127.0.0.1:${WEB_PORT:-8642} no_proxy=localhost,127.0.0.1
+    stubs/web/server.sh start
+}
+
 stop_services() {
+    stubs/web/server.sh stop
     [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
     [ -n "$SDE" ] && stubs/sde/server.sh stop || true
 }
@@ -53,6 +61,7 @@ test)
     display
     trap stop_services EXIT
     sde
+    web
     fail=0
     for p in tests/*/*.*proj; do
         dotnet test "$p" -nologo || fail=1
@@ -66,6 +75,7 @@ start)
     display
     trap stop_services EXIT
     sde
+    web
     mono stubs/ArcMap/bin/Debug/net48/ArcMap.exe "$@"
     ;;
 *)
