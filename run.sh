@@ -23,7 +23,9 @@ install() {
 
 build() {
     make -s -C stubs/native
-    for p in stubs/*/*.csproj */src/*.*proj; do
+    local projects=("$@")
+    [ $# -gt 0 ] || projects=(stubs/*/*.csproj */src/*.*proj)
+    for p in "${projects[@]}"; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
 }
@@ -71,7 +73,7 @@ test)
 start)
     shift
     install
-    build
+    build stubs/ArcMap/ArcMap.csproj
     display
     trap stop_services EXIT
     sde
