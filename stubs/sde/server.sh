@@ -54,7 +54,7 @@ GRANT SELECT, INSERT ON gis_stats.* TO '$SDE_USER'@'%';
 GRANT EXECUTE ON mdsys.* TO '$SDE_USER'@'%';
 GRANT EXECUTE ON sdo_geom.* TO '$SDE_USER'@'%';
 EOF
-    echo "geodatabase stand-in on $SDE_HOST:$SDE_PORT (data in $DIR)" >&2
+    echo "geodatabase stand-in on $SDE_HOST:$SDE_PORT, login $SDE_USER / $SDE_PASSWORD (data in $DIR)" >&2
 }
 
 case "$1" in
