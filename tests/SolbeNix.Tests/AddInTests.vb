@@ -11,7 +11,7 @@ Imports Xunit
 Public Class AddInTests
     Private Shared ReadOnly Captions As String() = {"    Search Metadata   ", "    Data from Geoweb   ", "    Help   "}
 
-    Private Shared Function LoadHost() As HostWindow
+    Friend Shared Function LoadHost() As HostWindow
         Dim app As New MxApplication()
         AppRef.Running = app
         Dim window As New HostWindow(app)

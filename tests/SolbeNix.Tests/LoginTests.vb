@@ -4,7 +4,6 @@ Imports System.Net
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports ArcMap
-Imports ESRI.ArcGIS.Framework
 Imports ESRI.ArcGIS.Geodatabase
 Imports Xunit
 
@@ -34,7 +33,7 @@ Public Class LoginTests
     <Fact>
     Public Sub SearchMetadataAsksForTheLoginThenOpensTheSearchForm()
         Dim searchForm As Form = Nothing
-        Using window As HostWindow = LoadHost()
+        Using window As HostWindow = AddInTests.LoadHost()
             WithDialogs(Sub() window.Toolbars.Single().Items(0).PerformClick(),
                         Login("", ""), Answer("OK"), Login(User, ""), Answer("OK"), Login(User, Password),
                         Function(f) Done(TypeOf f Is SearchForm, f,
@@ -52,7 +51,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub WrongPasswordFailsAndNoEndsTheLogin()
-        Using window As HostWindow = LoadHost()
+        Using window As HostWindow = AddInTests.LoadHost()
             WithDialogs(Sub() window.Toolbars.Single().Items(0).PerformClick(),
                         Login(User, Password & "x"), Answer("OK"), Answer("No"))
         End Using
@@ -119,14 +118,6 @@ Public Class LoginTests
         Assert.Equal({User, "Add Layer", CStr(Today.Year), CStr(Today.Month), CStr(Today.Day)}, rows.Single())
         Assert.Equal({"In recorder", "1", "2"}, Messages)
     End Sub
-
-    Private Shared Function LoadHost() As HostWindow
-        Dim app As New MxApplication()
-        AppRef.Running = app
-        Dim window As New HostWindow(app)
-        window.LoadAddIn(GetType(PelsaliaSearchToolbar).Assembly)
-        Return window
-    End Function
 
     ''' <summary>
     ''' Runs action while a timer on this thread drives the dialogs it opens: each tick hands the
