@@ -121,13 +121,16 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                 End If
                 ' Weights are ThemeKeywords 3, LayerDisplayName 2, and Publisher and Originator 1.
                 ' Example: "roads rail" with All gives
-                ' (LayerDisplayName:roads^2+OR+...)+AND+(LayerDisplayName:rail^2+OR+...).
+                ' ((LayerDisplayName:roads^2+OR+...)+AND+(LayerDisplayName:rail^2+OR+...)).
                 searchString = searchString + "(LayerDisplayName:" + term + "^2"
                 searchString = searchString + "+OR+ThemeKeywords:" + term + "^3"
                 searchString = searchString + "+OR+Publisher:" + term
                 searchString = searchString + "+OR+Originator:" + term + ")"
                 isFirst = False
             Next
+            ' As with the place terms, the parentheses stop the keywords' own OR from leaving all
+            ' but the last keyword optional next to the AND clauses added after them.
+            searchString = "(" + searchString + ")"
         End If
 
         Return searchString

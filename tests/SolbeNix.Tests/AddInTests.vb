@@ -11,8 +11,8 @@ Imports Xunit
 Public Class AddInTests
     Private Shared ReadOnly Captions As String() = {"    Search Metadata   ", "    Data from Geoweb   ", "    Help   "}
 
-    Friend Shared Function LoadHost() As HostWindow
-        Dim app As New MxApplication()
+    Friend Shared Function LoadHost(Optional app As MxApplication = Nothing) As HostWindow
+        If app Is Nothing Then app = New MxApplication()
         AppRef.Running = app
         Dim window As New HostWindow(app)
         window.LoadAddIn(GetType(PelsaliaSearchToolbar).Assembly)
