@@ -82,7 +82,10 @@ namespace ArcMap
                 item.Name = command.Name;
                 item.Text = command.Caption;
                 item.ToolTipText = command.Tooltip;
-                item.Click += delegate { command.OnClick(); };
+                // Mono leaves the other windows disabled when a modal dialog ends by Hide() instead of
+                // Close() (the add-in's login and Geoweb forms hide themselves): the window is enabled
+                // again once the command returns.
+                item.Click += delegate { command.OnClick(); Enabled = true; };
                 items.Add(item);
                 m_items.Add(new KeyValuePair<ToolStripItem, ICommand>(item, command));
             }

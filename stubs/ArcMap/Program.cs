@@ -55,6 +55,7 @@ namespace ArcMap
                     {
                         try { RunMacro(macro); }
                         catch (Exception e) { Console.Error.WriteLine(e); }
+                        window.Enabled = true; // as after a command (see HostWindow)
                     });
                 };
             Application.Run(window);
