@@ -6,26 +6,31 @@ set -e
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
+# Every project of the build; test projects are found under tests/.
+PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj
+001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj
+003_gardaLor/src/gardaLor.csproj
+002_SolbeNix/src/SolbeNix.vbproj
+stubs/ArcMap/ArcMap.csproj"
 
 install() {
     local need=()
     command -v mono >/dev/null || need+=(mono-complete)
     command -v Xvfb >/dev/null || need+=(xvfb)
     command -v xauth >/dev/null || need+=(xauth)
+    command -v python3 >/dev/null || need+=(python3)
     command -v gcc >/dev/null || need+=(gcc)
     command -v make >/dev/null || need+=(make)
-    command -v python3 >/dev/null || need+=(python3)
     if [ ${#need[@]} -gt 0 ]; then
         apt-get update -qq
         DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
     fi
 }
 
+# Builds the projects named (default: all) and the native stand-ins.
 build() {
     make -s -C stubs/native
-    local projects=("$@")
-    [ $# -gt 0 ] || projects=(stubs/*/*.csproj */src/*.*proj)
-    for p in "${projects[@]}"; do
+    for p in ${*:-$PROJECTS}; do
         dotnet build "$p" -nologo -v q -clp:ErrorsOnly
     done
 }

@@ -2,20 +2,8 @@ using System;
 using System.Runtime.InteropServices;
 using System.Collections;
 
-using ESRI.ArcGIS.PublisherControls;
-using ESRI.ArcGIS.Controls;
 using ESRI.ArcGIS.Carto;
-using ESRI.ArcGIS.Geometry;
-using ESRI.ArcGIS.Display;
-using ESRI.ArcGIS.GlobeCore;
-using ESRI.ArcGIS.Analyst3D;
-using ESRI.ArcGIS.GeoDatabaseDistributed;
-using ESRI.ArcGIS.Geodatabase;
-using ESRI.ArcGIS.DataSourcesRaster;
-using ESRI.ArcGIS.NetworkAnalysis;
 using ESRI.ArcGIS.SystemUI;
-using ESRI.ArcGIS.NetworkAnalyst;
-using ESRI.ArcGIS.GISClient;
 
 namespace gardaLor
 {
@@ -26,7 +14,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IActiveViewEvents.
 	/// </summary>
-	internal sealed class IActiveViewEvents_EventProvider : IActiveViewEvents_Event, IDisposable
+	internal sealed partial class IActiveViewEvents_EventProvider : IActiveViewEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
@@ -798,7 +786,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IMapFrameEvents.
 	/// </summary>
-	internal sealed class IMapFrameEvents_EventProvider : IMapFrameEvents_Event, IDisposable
+	internal sealed partial class IMapFrameEvents_EventProvider : IMapFrameEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
@@ -955,7 +943,7 @@ namespace gardaLor
 	/// <summary>
 	/// Event provider class for IComPropertySheetEvents.
 	/// </summary>
-	internal sealed class IComPropertySheetEvents_EventProvider : IComPropertySheetEvents_Event, IDisposable
+	internal sealed partial class IComPropertySheetEvents_EventProvider : IComPropertySheetEvents_Event, IDisposable
 	{
 		// Sink helper management fields
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
