@@ -20,7 +20,7 @@ Public Class clsGrabbingData
     ''' <param name="CatalogName">This is the name of the file we have been asked to load.
     ''' </param>
     ''' <param name="theDataType">This is the type of data we have been asked to open - It can be "Raster",  
-    ''' a vector type ("Point", "Polyline", "Line", "Polygon") or "uncertain".  DataTypes unknown are given a special
+    ''' a vector type ("Point", "Polyline", "Line", "Polygon"), each also in the catalogue's lower case, or "uncertain".  DataTypes unknown are given a special
     ''' designation as uncertain.  This routine passes over uncertains two times, making sure it loads the correct data.
     ''' </param>
     ''' <returns>True if successful, false otherwise</returns>
@@ -59,7 +59,7 @@ Public Class clsGrabbingData
         ' A data type matching none of these cases falls through, so the function returns False
         ' and shows no message.
         Select Case theDataType
-            Case "Raster"
+            Case "Raster", "raster"
                 Dim theRasterDataset As IRasterDataset
                 Dim theRasterLayer As IRasterLayer
                 Try
@@ -84,7 +84,7 @@ Public Class clsGrabbingData
                     Exit Function
                 End Try
 
-            Case "Point", "Polyline", "Line", "Polygon"
+            Case "Point", "Polyline", "Line", "Polygon", "point", "polyline", "line", "polygon"
                 Dim theFeatureClass As IFeatureClass
                 Dim theFeatureLayer As IFeatureLayer
                 Dim theFeatureWorkspace As IFeatureWorkspace

@@ -101,7 +101,11 @@ Public Class clsLoadResultsTable
         ' This sort runs last, so the grid ends up ordered by title (column 0).
         FormFrmResults.dgvSearchResults.Sort(FormFrmResults.dgvSearchResults.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
 
+        ' Mono's DataGridView has no EditingPanel (NotImplementedException): under Mono this line is
+        ' passed over; elsewhere it runs as before.
+        On Error Resume Next
         FormFrmResults.dgvSearchResults.EditingPanel.Enabled = False
+        On Error GoTo MyError1
 
         ' Global count read by other parts of the add-in; for example, 12 kept rows show as "(12
         ' layers were found)".

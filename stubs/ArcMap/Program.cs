@@ -1,11 +1,12 @@
 // Stand-in for the map application's start: sets the application that AppRef reaches, loads the
 // add-in (SolbeNix.dll beside this program) into the window, and after start runs one call of a
-// COM-callable add-in class when asked, as the host's macro facility would.
-//   ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]
+// COM-callable add-in class when asked, as the host's macro facility would (several --macro run in order).
+//   ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]...
 // A macro argument for a string array parameter is its elements separated by ';'.
 namespace ArcMap
 {
     using System;
+    using System.Collections.Generic;
     using System.Globalization;
     using System.IO;
     using System.Linq;
@@ -22,7 +23,7 @@ namespace ArcMap
         {
             int srid = 4326;
             var extent = new Envelope { XMin = -180, YMin = -90, XMax = 180, YMax = 90 };
-            string[] macro = null;
+            var macros = new List<string[]>();
             for (int i = 0; i < args.Length; i++)
             {
                 if (args[i] == "--srid" && i + 1 < args.Length)
@@ -34,12 +35,13 @@ namespace ArcMap
                 }
                 else if (args[i] == "--macro" && i + 2 < args.Length)
                 {
-                    macro = args.Skip(i + 1).ToArray();
-                    break;
+                    int end = Array.IndexOf(args, "--macro", i + 1);
+                    macros.Add(args.Skip(i + 1).Take((end < 0 ? args.Length : end) - i - 1).ToArray());
+                    i = (end < 0 ? args.Length : end) - 1;
                 }
                 else
                 {
-                    Console.Error.WriteLine("usage: ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]");
+                    Console.Error.WriteLine("usage: ArcMap.exe [--srid CODE] [--extent XMIN,YMIN,XMAX,YMAX] [--macro PROGID METHOD [ARGS...]]...");
                     return 2;
                 }
             }
@@ -48,13 +50,16 @@ namespace ArcMap
             AppRef.Running = app;
             var window = new HostWindow(app);
             window.LoadAddIn(Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SolbeNix.dll")));
-            if (macro != null)
+            if (macros.Count > 0)
                 window.Shown += delegate
                 {
                     window.BeginInvoke((Action)delegate
                     {
-                        try { RunMacro(macro); }
-                        catch (Exception e) { Console.Error.WriteLine(e); }
+                        foreach (string[] macro in macros)
+                        {
+                            try { RunMacro(macro); }
+                            catch (Exception e) { Console.Error.WriteLine(e); }
+                        }
                     });
                 };
             Application.Run(window);

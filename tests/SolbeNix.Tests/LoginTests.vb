@@ -14,7 +14,7 @@ Public Class LoginTests
 
     Private Shared ReadOnly User As String = Environment.GetEnvironmentVariable("SDE_USER")
     Private Shared ReadOnly Password As String = Environment.GetEnvironmentVariable("SDE_PASSWORD")
-    Private ReadOnly Messages As New List(Of String)
+    Friend ReadOnly Messages As New List(Of String)
     Private ReadOnly SavedProxy As IWebProxy = WebRequest.DefaultWebProxy
 
     Public Sub New()
@@ -124,7 +124,7 @@ Public Class LoginTests
     ''' newest visible form to the next step, which returns True once it has dealt with it. A dialog
     ''' that no step takes within 20 seconds is closed, so a broken job fails instead of hanging.
     ''' </summary>
-    Private Shared Sub WithDialogs(action As Action, ParamArray steps() As Func(Of Form, Boolean))
+    Friend Shared Sub WithDialogs(action As Action, ParamArray steps() As Func(Of Form, Boolean))
         Dim pending As New Queue(Of Func(Of Form, Boolean))(steps)
         Dim idle As Integer = 0
         Using timer As New Timer With {.Interval = 50}
@@ -158,7 +158,7 @@ Public Class LoginTests
     End Function
 
     ''' <summary>A step for a message box: notes its text and clicks the button.</summary>
-    Private Function Answer(button As String) As Func(Of Form, Boolean)
+    Friend Function Answer(button As String) As Func(Of Form, Boolean)
         Return Function(f)
                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                    If text Is Nothing Then Return False
@@ -169,12 +169,12 @@ Public Class LoginTests
     End Function
 
     ''' <summary>When matched, runs act once the tick is over (from the form's message loop).</summary>
-    Private Shared Function Done(matched As Boolean, f As Form, act As MethodInvoker) As Boolean
+    Friend Shared Function Done(matched As Boolean, f As Form, act As MethodInvoker) As Boolean
         If matched Then f.BeginInvoke(act)
         Return matched
     End Function
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+    Friend Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim waited As Integer = 0
         While Not condition() AndAlso waited < 100
             Threading.Thread.Sleep(50)
