@@ -19,6 +19,14 @@ Public Class AddInTests
         Return window
     End Function
 
+    ''' <summary>Points the browser command at record-browser.sh, which adds each address to the file returned.</summary>
+    Friend Shared Function RecordBrowser() As String
+        Dim record As String = Path.GetTempFileName()
+        File.Delete(record)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "record-browser.sh") & " " & record)
+        Return record
+    End Function
+
     <Fact>
     Public Sub HostShowsToolbarAndMenuWithTheThreeCommands()
         Using window As HostWindow = LoadHost()
@@ -52,9 +60,7 @@ Public Class AddInTests
 
     <Fact>
     Public Sub HelpHandsTheHelpGuideToTheBrowser()
-        Dim record As String = Path.GetTempFileName()
-        File.Delete(record)
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "record-browser.sh") & " " & record)
+        Dim record As String = RecordBrowser()
         Using window As HostWindow = LoadHost()
             window.Toolbars.Single().Items(2).PerformClick()
         End Using

@@ -82,9 +82,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub BadLoginFormOffersTheAccountPage()
-        Dim record As String = Path.GetTempFileName()
-        File.Delete(record)
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "record-browser.sh") & " " & record)
+        Dim record As String = AddInTests.RecordBrowser()
         ' Nothing answers on this port: the update page can't be reached, and the login click fails.
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
         GlobalVars.FormfrmLogin = New frmLogin

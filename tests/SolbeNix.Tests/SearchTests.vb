@@ -80,9 +80,7 @@ Public Class SearchTests
 
     <Fact>
     Public Sub ResultsFormAddsViewsHelpsSearchesAgainAndSearchesTheMap()
-        Dim record As String = Path.GetTempFileName()
-        File.Delete(record)
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "record-browser.sh") & " " & record)
+        Dim record As String = AddInTests.RecordBrowser()
         LoginTests.WithDialogs(AddressOf Basic().btnBrowse.PerformClick)
         Dim results As frmResults = GlobalVars.FormFrmResults
         Grid().ClearSelection()
