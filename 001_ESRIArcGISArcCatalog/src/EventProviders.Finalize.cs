@@ -1,24 +1,25 @@
+// The providers' other partial part: the finalizer that Dispose runs at once through reflection.
 namespace ESRI.ArcGIS.ArcCatalog
 {
-    internal sealed partial class IApplicationStatusEvents_EventProvider
+    using System.Collections;
+    using System.Runtime.InteropServices.ComTypes;
+
+    internal static class EventProviderTeardown
     {
         /// <summary>
-        /// Unadvises every sink still held and releases the connection point. Dispose runs it at once.
+        /// Unadvises every sink still held and releases the connection point, under the provider's
+        /// lock as its add and remove methods take it. A finalizer lets nothing escape.
         /// </summary>
-        ~IApplicationStatusEvents_EventProvider()
+        internal static void Run(object provider, IConnectionPoint connectionPoint, ArrayList sinkHelpers, System.Func<object, int> cookie)
         {
-			System.Threading.Monitor.Enter(this);
+			System.Threading.Monitor.Enter(provider);
 			try
 			{
-            if (m_ConnectionPoint != null)
+            if (connectionPoint != null)
             {
-                int count = m_aEventSinkHelpers.Count;
-                for (int i = 0; i < count; i++)
-                {
-                    IApplicationStatusEvents_SinkHelper aSinkHelper = (IApplicationStatusEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
-                }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                foreach (object sinkHelper in sinkHelpers)
+                    connectionPoint.Unadvise(cookie(sinkHelper));
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(connectionPoint);
             }
 			}
 			catch (System.Exception)
@@ -26,70 +27,32 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
 			finally
 			{
-				System.Threading.Monitor.Exit(this);
+				System.Threading.Monitor.Exit(provider);
 			}
+        }
+    }
+
+    internal sealed partial class IApplicationStatusEvents_EventProvider
+    {
+        ~IApplicationStatusEvents_EventProvider()
+        {
+            EventProviderTeardown.Run(this, m_ConnectionPoint, m_aEventSinkHelpers, sinkHelper => ((IApplicationStatusEvents_SinkHelper)sinkHelper).m_dwCookie);
         }
     }
 
     internal sealed partial class IGxDocumentEvents_EventProvider
     {
-        /// <summary>
-        /// Unadvises every sink still held and releases the connection point. Dispose runs it at once.
-        /// </summary>
         ~IGxDocumentEvents_EventProvider()
         {
-			System.Threading.Monitor.Enter(this);
-			try
-			{
-            if (m_ConnectionPoint != null)
-            {
-                int count = m_aEventSinkHelpers.Count;
-                for (int i = 0; i < count; i++)
-                {
-                    IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
-                }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
-            }
-			}
-			catch (System.Exception)
-			{
-			}
-			finally
-			{
-				System.Threading.Monitor.Exit(this);
-			}
+            EventProviderTeardown.Run(this, m_ConnectionPoint, m_aEventSinkHelpers, sinkHelper => ((IGxDocumentEvents_SinkHelper)sinkHelper).m_dwCookie);
         }
     }
 
     internal sealed partial class IGxDocumentEventsDisp_EventProvider
     {
-        /// <summary>
-        /// Unadvises every sink still held and releases the connection point. Dispose runs it at once.
-        /// </summary>
         ~IGxDocumentEventsDisp_EventProvider()
         {
-			System.Threading.Monitor.Enter(this);
-			try
-			{
-            if (m_ConnectionPoint != null)
-            {
-                int count = m_aEventSinkHelpers.Count;
-                for (int i = 0; i < count; i++)
-                {
-                    IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
-                    m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
-                }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
-            }
-			}
-			catch (System.Exception)
-			{
-			}
-			finally
-			{
-				System.Threading.Monitor.Exit(this);
-			}
+            EventProviderTeardown.Run(this, m_ConnectionPoint, m_aEventSinkHelpers, sinkHelper => ((IGxDocumentEventsDisp_SinkHelper)sinkHelper).m_dwCookie);
         }
     }
 }
