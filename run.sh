@@ -43,6 +43,12 @@ display() {
     fi
 }
 
+sde() {
+    set -a; . stubs/sde/login.env; set +a
+    stubs/sde/server.sh start
+    SDE=1
+}
+
 # The web stand-in answers the add-in's http addresses (search server, update page) as its proxy.
 web() {
     export WEB_PORT=${WEB_PORT:-8642} http_proxy=http://127.0.0.1:${WEB_PORT:-8642} no_proxy=localhost,127.0.0.1
@@ -52,6 +58,7 @@ web() {
 stop_services() {
     stubs/web/server.sh stop
     [ -n "$XVFB" ] && kill "$XVFB" 2>/dev/null || true
+    [ -n "$SDE" ] && stubs/sde/server.sh stop || true
 }
 
 case "$1" in
@@ -60,6 +67,7 @@ test)
     build
     display
     trap stop_services EXIT
+    sde
     web
     fail=0
     for p in tests/*/*.*proj; do
@@ -73,6 +81,7 @@ start)
     build stubs/ArcMap/ArcMap.csproj
     display
     trap stop_services EXIT
+    sde
     web
     mono stubs/ArcMap/bin/Debug/net48/ArcMap.exe "$@"
     ;;
