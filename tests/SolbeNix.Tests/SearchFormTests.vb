@@ -74,7 +74,7 @@ Public Class SearchFormTests
         Dim app As New MxApplication()
         Dim form As SearchForm = Open(app)
         Dim grid As DataGridView = Ctl(form, "dgvSearchResults")
-        Dim record As String = Browser()
+        Dim record As String = AddInTests.RecordBrowser()
         Search(form, "boston", All, "", All)
         grid.SelectAll()
         Click(form, "cmdViewMetadata")
@@ -114,7 +114,7 @@ Public Class SearchFormTests
 
     ''' <summary>Opens the three workspaces, as the login form does.</summary>
     Private Shared Sub LogIn()
-        GlobalVars.openSDEWorkspace = New clsSDELogin().SDELogin(LoginTests.User, LoginTests.Password)
+        GlobalVars.openSDEWorkspace = New clsSDELogin().SDELogin(Environment.GetEnvironmentVariable("SDE_USER"), Environment.GetEnvironmentVariable("SDE_PASSWORD"))
         Assert.NotNull(GlobalVars.openSDEWorkspace)
     End Sub
 
@@ -175,14 +175,6 @@ Public Class SearchFormTests
                                         End Sub)
         LoginTests.WithDialogs(AddressOf command.PerformClick, {add}.Concat(steps).ToArray())
     End Sub
-
-    ''' <summary>Points the browser command at a new record file and gives its name.</summary>
-    Private Shared Function Browser() As String
-        Dim record As String = Path.GetTempFileName()
-        File.Delete(record)
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "record-browser.sh") & " " & record)
-        Return record
-    End Function
 
     ''' <summary>The addresses handed to the browser once there are count of them, sorted; the record is emptied.</summary>
     Private Shared Function Browsed(record As String, count As Integer) As String()
