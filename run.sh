@@ -4,7 +4,6 @@
 #   ./run.sh start [options] start the program: the host stand-in with the add-in
 set -e
 cd "$(dirname "$0")"
-ROOT=$PWD
 export MONO_IOMAP=all
 # Every project of the build; test projects are found under tests/.
 PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj

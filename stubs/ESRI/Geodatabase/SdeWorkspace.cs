@@ -67,13 +67,14 @@ namespace ESRI.ArcGIS.DataSourcesGDB
         {
             var names = new List<string>();
             var parameters = new List<string>();
+            var fields = (SdeFields)row.Fields;
             using (var command = new MySqlCommand { Connection = m_connection })
             {
-                for (int i = 0; i < row.FieldNames.Count; i++)
+                for (int i = 0; i < fields.Count; i++)
                 {
                     if (!row.IsSet(i))
                         continue;
-                    names.Add(Quote(row.FieldNames.Name(i)));
+                    names.Add(Quote(fields.Name(i)));
                     parameters.Add("@p" + i);
                     command.Parameters.AddWithValue("@p" + i, row[i]);
                 }
@@ -239,6 +240,7 @@ namespace ESRI.ArcGIS.DataSourcesGDB
     /// <summary>A row read from a cursor, or a row buffer whose set values an insert cursor writes.</summary>
     public partial class SdeRow : IRow
     {
+        private readonly SdeFields m_fields;
         private readonly object[] m_values;
         private readonly bool[] m_set;
 
@@ -249,8 +251,6 @@ namespace ESRI.ArcGIS.DataSourcesGDB
             m_set = new bool[values.Length];
         }
 
-        private readonly SdeFields m_fields;
-
         public IFields Fields { get { return m_fields; } }
 
         public object this[int index]
@@ -258,8 +258,6 @@ namespace ESRI.ArcGIS.DataSourcesGDB
             get { return m_values[index]; }
             set { m_values[index] = value; m_set[index] = true; }
         }
-
-        internal SdeFields FieldNames { get { return m_fields; } }
 
         internal bool IsSet(int index)
         {

@@ -3,8 +3,6 @@
 // Geometry/Projection.cs.
 namespace ESRI.ArcGIS.Geometry
 {
-    using System;
-
     public partial interface ISpatialReference
     {
         int FactoryCode { get; }
