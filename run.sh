@@ -63,14 +63,14 @@ stop_services() {
 case "$1" in
 test)
     install
-    build
+    build $PROJECTS tests/*/*.*proj
     display
     trap stop_services EXIT
     sde
     web
     fail=0
     for p in tests/*/*.*proj; do
-        dotnet test "$p" -nologo || fail=1
+        dotnet test "$p" -nologo --no-build || fail=1
     done
     exit $fail
     ;;
