@@ -5,6 +5,8 @@
 set -e
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# Mono's corlib finds ole32 (stubs/native) only through the library search path.
+export LD_LIBRARY_PATH=$PWD/stubs/native${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}
 # Every project of the build; test projects are found under tests/.
 PROJECTS="stubs/ESRI/ESRI.ArcGIS.csproj
 001_ESRIArcGISArcCatalog/src/ESRI.ArcGIS.ArcCatalog.csproj

@@ -1,11 +1,13 @@
 // Stand-in for the host's COM event source: a managed connection-point container. It keeps the
 // sinks advised on each event interface by cookie and lets a caller fire one of that interface's
-// methods on every advised sink, as the host does when the event happens.
+// methods on every advised sink, as the host does when the event happens. Events<T> does what the
+// runtime does when a caller takes an event interface from a COM object: makes its provider.
 namespace ESRI.ArcGIS
 {
     using System;
     using System.Collections.Generic;
     using System.Linq;
+    using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
 
     public class EventSource : IConnectionPointContainer
@@ -28,6 +30,16 @@ namespace ESRI.ArcGIS
             if (!m_points.TryGetValue(riid, out point))
                 m_points[riid] = point = new ConnectionPoint(this, riid);
             return point;
+        }
+
+        /// <summary>
+        /// The event interface T (an *_Event interface) as the provider that its ComEventInterface
+        /// attribute names, made over this source.
+        /// </summary>
+        public T Events<T>()
+        {
+            var events = (ComEventInterfaceAttribute)Attribute.GetCustomAttribute(typeof(T), typeof(ComEventInterfaceAttribute));
+            return (T)Activator.CreateInstance(events.EventProvider, this);
         }
 
         /// <summary>

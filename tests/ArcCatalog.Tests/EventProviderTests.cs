@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Linq;
 using ESRI.ArcGIS;
@@ -13,7 +14,7 @@ public class EventProviderTests
     [Fact]
     public void DocumentEventsReachTheirHandlers()
     {
-        var provider = new IGxDocumentEvents_EventProvider(source);
+        var provider = source.Events<IGxDocumentEvents_Event>();
         provider.add_ActiveViewChanged(() => calls.Add("view"));
         provider.add_NewDocument(() => calls.Add("new"));
         provider.add_OpenDocument(() => calls.Add("open"));
@@ -36,7 +37,7 @@ public class EventProviderTests
     [Fact]
     public void ContextMenuWithNoHandlerKeepsTheHostsFlag()
     {
-        new IGxDocumentEvents_EventProvider(source).add_NewDocument(() => { });
+        source.Events<IGxDocumentEvents_Event>().add_NewDocument(() => { });
         var args = new object[] { 1, 2, true };
         source.Fire(typeof(IGxDocumentEvents), "OnContextMenu", args);
         Assert.True((bool)args[2]);
@@ -45,7 +46,7 @@ public class EventProviderTests
     [Fact]
     public void DispatchEventsReachTheirHandlers()
     {
-        var provider = new IGxDocumentEventsDisp_EventProvider(source);
+        var provider = source.Events<IGxDocumentEventsDisp_Event>();
         provider.add_ActiveViewChanged(() => calls.Add("view"));
         provider.add_NewDocument(() => calls.Add("new"));
         provider.add_OpenDocument(() => calls.Add("open"));
@@ -69,7 +70,7 @@ public class EventProviderTests
     [Fact]
     public void InitializedReachesItsHandler()
     {
-        new IApplicationStatusEvents_EventProvider(source).add_Initialized(() => calls.Add("init"));
+        source.Events<IApplicationStatusEvents_Event>().add_Initialized(() => calls.Add("init"));
         source.Fire(typeof(IApplicationStatusEvents), "Initialized");
         Assert.Equal(new[] { "init" }, calls);
     }
@@ -77,10 +78,10 @@ public class EventProviderTests
     [Fact]
     public void DisposeUnadvisesEverySink()
     {
-        var provider = new IGxDocumentEvents_EventProvider(source);
+        var provider = source.Events<IGxDocumentEvents_Event>();
         provider.add_NewDocument(() => calls.Add("new"));
         provider.add_CloseDocument(() => calls.Add("close"));
-        provider.Dispose();
+        ((IDisposable)provider).Dispose();
         source.Fire(typeof(IGxDocumentEvents), "NewDocument");
         Assert.Empty(source.Point(typeof(IGxDocumentEvents).GUID).Sinks);
         Assert.Empty(calls);

@@ -70,6 +70,14 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub ActivationWithNoWorkspaceReportsToTheErrorDialog()
+        GlobalVars.openSDEWorkspace = Nothing
+        Assert.Empty(Basic().cboPublisherChoices.Items)
+        Dim errorLog As Object = GetType(FrmBasic).Assembly.GetType("SolbeNix.ErrorHandling").GetField("pErrorLog", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Assert.True(CType(errorLog, gardaLor.ErrorDialog).Visible)
+    End Sub
+
+    <Fact>
     Public Sub BrowseAllListsEveryLayerButMaps()
         LoginTests.WithDialogs(AddressOf Basic().btnBrowse.PerformClick)
         Assert.Equal({"Boston Orthophoto 2008", "Boston Roads 2005", "Cambridge Buildings 2010", "Massachusetts Towns 2000",

@@ -5,65 +5,66 @@ namespace gardaLor.Tests
     using System;
     using System.Linq;
     using System.Reflection;
+    using System.Runtime.InteropServices;
     using Xunit;
 
     public class EventJobTests
     {
         [Theory]
-        [InlineData(typeof(IActiveViewEvents_EventProvider))]
-        [InlineData(typeof(IAnnotationErrorEvents_EventProvider))]
-        [InlineData(typeof(IARControlEvents_EventProvider))]
-        [InlineData(typeof(IBasicOverposterEvents_EventProvider))]
-        [InlineData(typeof(IComPropertySheetEvents_EventProvider))]
-        [InlineData(typeof(ICustomizeDialogEvents_EventProvider))]
-        [InlineData(typeof(IDisplayEvents_EventProvider))]
-        [InlineData(typeof(IERasterStatus_EventProvider))]
-        [InlineData(typeof(IFeatureLayerSelectionEvents_EventProvider))]
-        [InlineData(typeof(IFeatureProgress_EventProvider))]
-        [InlineData(typeof(IGeoReferenceEvents_EventProvider))]
-        [InlineData(typeof(IGlobeDisplayEvents_EventProvider))]
-        [InlineData(typeof(IGraphicsContainerEvents_EventProvider))]
-        [InlineData(typeof(ILayerEvents_EventProvider))]
-        [InlineData(typeof(IMapControlEvents2_EventProvider))]
-        [InlineData(typeof(IMapEvents2_EventProvider))]
-        [InlineData(typeof(IMapEvents3_EventProvider))]
-        [InlineData(typeof(IMapEvents_EventProvider))]
-        [InlineData(typeof(IMapFrameEvents_EventProvider))]
-        [InlineData(typeof(IMapSurroundEvents_EventProvider))]
-        [InlineData(typeof(INAContextEvents_EventProvider))]
-        [InlineData(typeof(INetworkLoaderProgress_EventProvider))]
-        [InlineData(typeof(IObjectClassEvents_EventProvider))]
-        [InlineData(typeof(IObjectClassSchemaEvents_EventProvider))]
-        [InlineData(typeof(IOperationProgress_EventProvider))]
-        [InlineData(typeof(IPageEvents_EventProvider))]
-        [InlineData(typeof(IPageLayoutControlEvents_EventProvider))]
-        [InlineData(typeof(IRasterDataManagementEvents_EventProvider))]
-        [InlineData(typeof(IRasterStatus2_EventProvider))]
-        [InlineData(typeof(IRasterStatus_EventProvider))]
-        [InlineData(typeof(IRasterStatusEvent2_EventProvider))]
-        [InlineData(typeof(IRasterStatusEvent_EventProvider))]
-        [InlineData(typeof(IRealTimeFeedEvents_EventProvider))]
-        [InlineData(typeof(IRealTimeFeedManagerEvents_EventProvider))]
-        [InlineData(typeof(IRelationshipClassEvents_EventProvider))]
-        [InlineData(typeof(IRepairConnectivityProgressEvents_EventProvider))]
-        [InlineData(typeof(IReplicaProgress_EventProvider))]
-        [InlineData(typeof(ISceneControlEvents_EventProvider))]
-        [InlineData(typeof(ISceneGraphEvents_EventProvider))]
-        [InlineData(typeof(ISceneGraphEventsDisp_EventProvider))]
-        [InlineData(typeof(ISceneRendererEvents_EventProvider))]
-        [InlineData(typeof(ISelectionEvents_EventProvider))]
-        [InlineData(typeof(ITOCBuddyEvents_EventProvider))]
-        [InlineData(typeof(ITOCControlEvents_EventProvider))]
-        [InlineData(typeof(IToolbarControlEvents_EventProvider))]
-        [InlineData(typeof(ITopologyClassEvents_EventProvider))]
-        [InlineData(typeof(ITransformEvents_EventProvider))]
-        [InlineData(typeof(IVersionEvents2_EventProvider))]
-        [InlineData(typeof(IWMSClientEvents_EventProvider))]
-        [InlineData(typeof(IWorkspaceEditEvents_EventProvider))]
-        [InlineData(typeof(IWorkspaceEvents_EventProvider))]
-        public void HandlersHearTheSourceUntilRemoved(Type provider)
+        [InlineData(typeof(IActiveViewEvents_Event))]
+        [InlineData(typeof(IAnnotationErrorEvents_Event))]
+        [InlineData(typeof(IARControlEvents_Event))]
+        [InlineData(typeof(IBasicOverposterEvents_Event))]
+        [InlineData(typeof(IComPropertySheetEvents_Event))]
+        [InlineData(typeof(ICustomizeDialogEvents_Event))]
+        [InlineData(typeof(IDisplayEvents_Event))]
+        [InlineData(typeof(IERasterStatus_Event))]
+        [InlineData(typeof(IFeatureLayerSelectionEvents_Event))]
+        [InlineData(typeof(IFeatureProgress_Event))]
+        [InlineData(typeof(IGeoReferenceEvents_Event))]
+        [InlineData(typeof(IGlobeDisplayEvents_Event))]
+        [InlineData(typeof(IGraphicsContainerEvents_Event))]
+        [InlineData(typeof(ILayerEvents_Event))]
+        [InlineData(typeof(IMapControlEvents2_Event))]
+        [InlineData(typeof(IMapEvents2_Event))]
+        [InlineData(typeof(IMapEvents3_Event))]
+        [InlineData(typeof(IMapEvents_Event))]
+        [InlineData(typeof(IMapFrameEvents_Event))]
+        [InlineData(typeof(IMapSurroundEvents_Event))]
+        [InlineData(typeof(INAContextEvents_Event))]
+        [InlineData(typeof(INetworkLoaderProgress_Event))]
+        [InlineData(typeof(IObjectClassEvents_Event))]
+        [InlineData(typeof(IObjectClassSchemaEvents_Event))]
+        [InlineData(typeof(IOperationProgress_Event))]
+        [InlineData(typeof(IPageEvents_Event))]
+        [InlineData(typeof(IPageLayoutControlEvents_Event))]
+        [InlineData(typeof(IRasterDataManagementEvents_Event))]
+        [InlineData(typeof(IRasterStatus2_Event))]
+        [InlineData(typeof(IRasterStatus_Event))]
+        [InlineData(typeof(IRasterStatusEvent2_Event))]
+        [InlineData(typeof(IRasterStatusEvent_Event))]
+        [InlineData(typeof(IRealTimeFeedEvents_Event))]
+        [InlineData(typeof(IRealTimeFeedManagerEvents_Event))]
+        [InlineData(typeof(IRelationshipClassEvents_Event))]
+        [InlineData(typeof(IRepairConnectivityProgressEvents_Event))]
+        [InlineData(typeof(IReplicaProgress_Event))]
+        [InlineData(typeof(ISceneControlEvents_Event))]
+        [InlineData(typeof(ISceneGraphEvents_Event))]
+        [InlineData(typeof(ISceneGraphEventsDisp_Event))]
+        [InlineData(typeof(ISceneRendererEvents_Event))]
+        [InlineData(typeof(ISelectionEvents_Event))]
+        [InlineData(typeof(ITOCBuddyEvents_Event))]
+        [InlineData(typeof(ITOCControlEvents_Event))]
+        [InlineData(typeof(IToolbarControlEvents_Event))]
+        [InlineData(typeof(ITopologyClassEvents_Event))]
+        [InlineData(typeof(ITransformEvents_Event))]
+        [InlineData(typeof(IVersionEvents2_Event))]
+        [InlineData(typeof(IWMSClientEvents_Event))]
+        [InlineData(typeof(IWorkspaceEditEvents_Event))]
+        [InlineData(typeof(IWorkspaceEvents_Event))]
+        public void HandlersHearTheSourceUntilRemoved(Type eventInterface)
         {
-            var events = new Events(provider);
+            var events = new Events(eventInterface);
             var names = events.Names.ToList();
             var first = names.ToDictionary(n => n, n => events.Add(n, 1));
             foreach (string name in names) events.Add(name, 2);
@@ -97,29 +98,28 @@ namespace gardaLor.Tests
         [Fact]
         public void DisposeUnadvisesEverySink()
         {
-            var providers = typeof(ILayerEvents_SinkHelper).Assembly.GetTypes().Where(t => t.Name.EndsWith("_EventProvider")
-                && t.GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly).Any(m => m.Name == "Finalize" || m.Name == "Cleanup")).ToList();
-            Assert.NotEmpty(providers);
-            foreach (Type provider in providers)
+            var eventInterfaces = Events.Interfaces.Where(t => t.GetCustomAttribute<ComEventInterfaceAttribute>().EventProvider
+                .GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly).Any(m => m.Name == "Finalize" || m.Name == "Cleanup")).ToList();
+            Assert.NotEmpty(eventInterfaces);
+            foreach (Type eventInterface in eventInterfaces)
             {
-                var events = new Events(provider);
+                var events = new Events(eventInterface);
                 foreach (string name in events.Names) events.Add(name, 1);
                 Exception e = Record.Exception(() => ((IDisposable)events.Provider).Dispose());
                 // The connection point is released last, which Mono refuses for the managed stand-in
                 // (a finalizer run through Dispose swallows that).
-                Assert.True(e == null || (e is TargetInvocationException ? e.InnerException : e) is ArgumentException, provider.Name);
-                Assert.True(events.Sinks == 0, provider.Name);
+                Assert.True(e == null || (e is TargetInvocationException ? e.InnerException : e) is ArgumentException, eventInterface.Name);
+                Assert.True(events.Sinks == 0, eventInterface.Name);
             }
         }
 
         [Fact]
         public void ReturnedAndByReferenceValuesReachTheSource()
         {
-            var providers = typeof(ILayerEvents_SinkHelper).Assembly.GetTypes().Where(t => t.Name.EndsWith("_EventProvider")).ToList();
             int checkedEvents = 0;
-            foreach (Type provider in providers)
+            foreach (Type eventInterface in Events.Interfaces)
             {
-                var events = new Events(provider);
+                var events = new Events(eventInterface);
                 foreach (string name in events.Names)
                 {
                     MethodInfo method = events.SourceInterface.GetMethod(name);
@@ -128,9 +128,9 @@ namespace gardaLor.Tests
                     events.Add(name, 1);
                     object result = events.Fire(name, 1);
                     if (method.ReturnType != typeof(void))
-                        Assert.True(Events.Same(Events.Sample(method.ReturnType, 90), result), provider.Name + " " + name);
+                        Assert.True(Events.Same(Events.Sample(method.ReturnType, 90), result), eventInterface.Name + " " + name);
                     foreach (ParameterInfo p in method.GetParameters().Where(p => p.ParameterType.IsByRef))
-                        Assert.True(Events.Same(Events.Sample(p.ParameterType, 90), events.Reply[p.Position]), provider.Name + " " + name + " " + p.Name);
+                        Assert.True(Events.Same(Events.Sample(p.ParameterType, 90), events.Reply[p.Position]), eventInterface.Name + " " + name + " " + p.Name);
                     checkedEvents++;
                 }
                 Assert.Empty(events.Faults);

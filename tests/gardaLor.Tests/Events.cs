@@ -24,11 +24,17 @@ namespace gardaLor.Tests
         {
         }
 
-        public Events(Type provider)
+        /// <summary>The event interface's provider over the source, taken as a caller takes it.</summary>
+        public Events(Type eventInterface)
         {
-            Provider = Activator.CreateInstance(provider, Source);
-            SourceInterface = provider.GetInterfaces().Select(i => i.GetCustomAttribute<ComEventInterfaceAttribute>())
-                .Single(a => a != null).SourceInterface;
+            Provider = typeof(EventSource).GetMethod("Events").MakeGenericMethod(eventInterface).Invoke(Source, null);
+            SourceInterface = eventInterface.GetCustomAttribute<ComEventInterfaceAttribute>().SourceInterface;
+        }
+
+        /// <summary>Part 003's event interfaces (*_Event), each naming its provider.</summary>
+        public static IEnumerable<Type> Interfaces
+        {
+            get { return typeof(ILayerEvents_Event).Assembly.GetTypes().Where(t => t.GetCustomAttribute<ComEventInterfaceAttribute>() != null); }
         }
 
         public IEnumerable<string> Names
