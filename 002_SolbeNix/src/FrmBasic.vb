@@ -36,6 +36,7 @@ Public Class FrmBasic
     Dim strSearchDetailText As String
     Dim myLoadResultsTable As clsLoadResultsTable
     Dim myStats As New clsLoadResultsTable
+    Dim retries440 As Integer
     ' CheckState 1 is Checked; an indeterminate state counts as not checked.
     If chkUseSpatialSearch.CheckState = 1 Then
         strSearchDetailText = Me.txtSearchText.Text & ", " & Me.cboSearchType.Text & ", Spatial Search Enabled"
@@ -94,9 +95,10 @@ Public Class FrmBasic
     End If
     Exit Sub
 ErrorHandler:
-    ' Resume re-runs the statement that raised error 440, so that call is retried until it stops
-    ' raising 440.
-    If Err.Number = 440 Then
+    ' Resume re-runs the statement that raised error 440, up to three times; a lasting 440 is
+    ' reported like any other error.
+    If Err.Number = 440 And retries440 < 3 Then
+      retries440 += 1
       Resume
     End If
     HandleError(True, "FrmBasic.Search  " & GetErrorLineNumberString(Erl()), Err.Number, Err.Source, Err.Description, 4, 0, 0, 0, 0)
@@ -131,9 +133,9 @@ ErrorHandler:
   Private Sub FrmBasic_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
     On Error GoTo ErrorHandler
     ' Activated fires each time the form regains focus. The publisher list is rebuilt from the
-    ' database and any typed search text is cleared every time.
+    ' database and the search text of the last search is put back every time.
     Me.cboPublisherChoices.Items.Clear()
-    Me.txtSearchText.Text = ""
+    Me.txtSearchText.Text = Me.LastBasicText
     Dim pFWorkspace As IFeatureWorkspace
     pFWorkspace = CType(GlobalVars.openSDEWorkspace, IFeatureWorkspace)
     Dim pQueryDef As IQueryDef

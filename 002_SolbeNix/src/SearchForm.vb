@@ -111,14 +111,17 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
         Dim term As String
         Dim searchString As String = ""
         Dim isFirst As Boolean = True
-        If inputString <> "" Then
+        ' Runs of spaces and leading or trailing spaces give no terms of their own.
+        If StripExtraWhiteSpace(inputString) <> "" Then
             ' Substring to format  and add keyword searches 
-            terms = inputString.Split(" ")
+            terms = StripExtraWhiteSpace(inputString).Split(" ")
             For Each term In terms
                 If isFirst = False Then
                     searchString = searchString + logicString
 
                 End If
+                ' Characters such as & # + % are escaped so the term stays one URL parameter value.
+                term = Uri.EscapeDataString(term)
                 ' Weights are ThemeKeywords 3, LayerDisplayName 2, and Publisher and Originator 1.
                 ' Example: "roads rail" with All gives
                 ' ((LayerDisplayName:roads^2+OR+...)+AND+(LayerDisplayName:rail^2+OR+...)).
@@ -159,7 +162,7 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
         Dim term As String
         Dim searchString As String = ""
         Dim isFirst As Boolean = True
-        If placeString <> "" Then
+        If StripExtraWhiteSpace(placeString) <> "" Then
             ' Substring to format  and add keyword searches 
             If Keywords <> "" Then
                 Keywords = Keywords + logicString
@@ -167,12 +170,13 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
             ' The parentheses stop the place terms' own OR/AND from binding to the keyword
             ' clauses.
             Keywords = Keywords + "("
-            terms = placeString.Split(" ")
+            terms = StripExtraWhiteSpace(placeString).Split(" ")
             For Each term In terms
                 If isFirst = False Then
                     Keywords = Keywords + logicString
 
                 End If
+                term = Uri.EscapeDataString(term)
                 ' For place terms, the display name weighs 4 and PlaceKeywords 3.
                 Keywords = Keywords + "(LayerDisplayName:" + term + "^4+OR+PlaceKeywords:" + term + "^3)"
                 isFirst = False
@@ -313,8 +317,14 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                     factory = New SpatialReferenceEnvironment
                     EsriCode = theDoc.FocusMap.SpatialReference.FactoryCode
 
-                    ' Factory code 3857 is not passed on; 102113 is created in its place.
-                    If EsriCode <> 3857 Then
+                    ' Factory code 3857 is not passed on; 102113 is created in its place. A
+                    ' geographic map's degrees are taken as NAD83, as clsLoadResultsTable does, and
+                    ' a custom reference (code 0) is used as it is.
+                    If EsriCode = 4326 Or EsriCode = 4322 Or EsriCode = 4608 Or EsriCode = 4269 Or EsriCode = 104000 Then
+                        esriFrom_SR = esriTo_SR
+                    ElseIf EsriCode = 0 Then
+                        esriFrom_SR = theDoc.FocusMap.SpatialReference
+                    ElseIf EsriCode <> 3857 Then
                         projCoord = factory.CreateProjectedCoordinateSystem(theDoc.FocusMap.SpatialReference.FactoryCode)
                         esriFrom_SR = projCoord
                     Else
@@ -393,21 +403,22 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
         End If
 
         ' Xml Reader to parse results from web service reques
-        Dim reader As XmlReader = _
-            XmlReader.Create("http://geodata.tufts.edu/solr/select/?" & term & "=" + theSearch & _
+        Dim reader As XmlReader = Nothing
+        Try
+            ' Create already sends the request, so an unreachable server is caught below.
+            reader = XmlReader.Create("http://geodata.tufts.edu/solr/select/?" & term & "=" + theSearch & _
             "&rows=3000&fl=DataType,LayerDisplayName,LayerId,score&sort=score+desc")
 
-        Dim LayerIdFlag As Boolean = False
-        Dim LayerNameFlag As Boolean = False
-        Dim DatatypeFlag As Boolean = False
-        Dim nameStore As String = ""
-        Dim IdStore As String = ""
-        Dim typeStore As String = ""
-        Dim nodeField As String = ""
-        Dim FoundOne As Boolean = False
-        Dim counter As Integer = 0
+            Dim LayerIdFlag As Boolean = False
+            Dim LayerNameFlag As Boolean = False
+            Dim DatatypeFlag As Boolean = False
+            Dim nameStore As String = ""
+            Dim IdStore As String = ""
+            Dim typeStore As String = ""
+            Dim nodeField As String = ""
+            Dim FoundOne As Boolean = False
+            Dim counter As Integer = 0
 
-        Try
             ' Read from the contructed reader 
             ' Reader works for xml with similar organized structure to the document inputs
             ' Read each node 
@@ -496,7 +507,7 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
 
             lblNumberResults.Text = counter & " results"
         Catch ex As Exception
-            reader.Close()
+            If reader IsNot Nothing Then reader.Close()
             MsgBox(ex.ToString, vbCritical, "Please copy and forward to " & GlobalVars.HelpEmail)
         End Try
     End Sub

@@ -140,20 +140,25 @@ Public Class clsGrabbingData
                     ' Now, try vector
 
                     theFeatureWorkspace = openSDEWorkspace
-                    ' This vector attempt runs inside the Catch block, so an exception here is not
-                    ' handled in this function and propagates to the caller.
-                    theFeatureClass = theFeatureWorkspace.OpenFeatureClass(CatalogName.Replace("PELSALIA.", ""))
-                    If theFeatureClass Is Nothing Then
-                        GrabLayer = False
+                    ' This vector attempt runs inside the Catch block, so it has a handler of its
+                    ' own: a failure is reported as in the vector case and the caller gets False.
+                    Try
+                        theFeatureClass = theFeatureWorkspace.OpenFeatureClass(CatalogName.Replace("PELSALIA.", ""))
+                        If theFeatureClass Is Nothing Then
+                            GrabLayer = False
+                            Exit Function
+                        End If
+                        theFeatureLayer = New ESRI.ArcGIS.Carto.FeatureLayer
+                        theFeatureLayer.FeatureClass = theFeatureClass
+                        theDataset = CType(theFeatureClass, IDataset)
+                        theFeatureLayer.Name = theDataset.Name
+                        pMap.AddLayer(theFeatureLayer)
+                        theDoc.ActiveView.Refresh()
+                        GrabLayer = True
+                    Catch exVector As Exception
+                        MsgBox(exVector.ToString, vbCritical, "Please copy and forward to " & HelpEmail & ", include Vector Failure")
                         Exit Function
-                    End If
-                    theFeatureLayer = New ESRI.ArcGIS.Carto.FeatureLayer
-                    theFeatureLayer.FeatureClass = theFeatureClass
-                    theDataset = CType(theFeatureClass, IDataset)
-                    theFeatureLayer.Name = theDataset.Name
-                    pMap.AddLayer(theFeatureLayer)
-                    theDoc.ActiveView.Refresh()
-                    GrabLayer = True
+                    End Try
 
                 End Try
 

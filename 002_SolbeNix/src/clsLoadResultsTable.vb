@@ -342,14 +342,15 @@ End Function
     End Function
 
     ''' <summary>
-    ''' The alias m matches the m. prefix on every column LoadResultsTable selects.
+    ''' The alias m matches the m. prefix on every column LoadResultsTable selects; the view holds
+    ''' every catalogue column of the rows the query finds, filesize among them.
     ''' </summary>
     Public Function QueryToInlineView(ByVal query As String) As String
         ' convert query to a form that can be used in a FROM statement.
-        ' e.g. query = "Select name from trees where age > 10" is converted to
-        '      (select name from trees where age > 10) m
+        ' e.g. query = "Select title, catalog_name, geometry_type from ..." is converted to
+        '      (SELECT m.* FROM sde_data.sds_metadata_vector_raster_mv m WHERE (m.title, ...) in (...)) m
 
-        Return "(" & vbCrLf & query & vbCrLf & ") m"
+        Return "(" & vbCrLf & "SELECT m.* FROM sde_data.sds_metadata_vector_raster_mv m WHERE " & QueryToWhereClause(query) & vbCrLf & ") m"
 
     End Function
 
@@ -394,26 +395,33 @@ End Function
             Dim query As Object
             query = ""
             Dim temp() As String
-            temp = Split(SearchText, " ")
+            ' Runs of spaces and leading or trailing spaces give no terms of their own.
+            temp = Split(StripExtraWhiteSpace(SearchText), " ")
 
             For Each QueryText As String In temp
+                ' A failure code (not a String) ends the loop and is kept for the check below.
+                Dim SqlString = CreateSQLQuery(SearchType, QueryText, UseGeometryToo)
+                If TypeName(SqlString) <> "String" Then
+                    query = SqlString
+                    Exit For
+                End If
                 If query = "" Then
-                    ' The opening "(" here is closed once, after the loop, so the whole chain of
-                    ' terms forms a single derived table.
-                    query = "Select Distinct * from (" & CreateSQLQuery(SearchType, QueryText, UseGeometryToo)
+                    ' The opening "(" here is closed once, after the check below, so the whole
+                    ' chain of terms forms a single derived table.
+                    query = "Select Distinct * from (" & SqlString
                     '"Select distinct * from (" and ")" added to make this if . . . then . . . else work for both first and subsequent search terms
                 Else
                     query = query & vbCrLf & theConjunction & vbCrLf & _
-                            CreateSQLQuery(SearchType, QueryText, UseGeometryToo)
+                            SqlString
                 End If
             Next QueryText
-            query = query + ")"
 
             ' Check for failure: 
             If TypeName(query) <> "String" Then
                 MsgBox("Failed to create SQL statement (code = " & query & ")", MsgBoxStyle.Exclamation, "Internal Error")
                 Return False
             End If
+            query = query + ")"
 
             ' ---------------------  Send Statement to Database ----------------------
             Dim txtQuery As String
@@ -564,15 +572,16 @@ End Function
                 Dim intEPSG As Integer = pDoc.FocusMap.SpatialReference.FactoryCode
 
                 Dim pSRef1 As ISpatialReference
-                '4326 WGS84
-                If intEPSG <> 4326 Then
+                '4326 WGS84 , 4322 WGS72, 4608 Puerto Rico and Virgin Islands-1982, 4269 NAD 83, Lambert Conformal Conic 104000, as in AddSpatialSearch
+                If intEPSG <> 4326 And intEPSG <> 4322 _
+                    And intEPSG <> 4608 And intEPSG <> 4269 And intEPSG <> 104000 Then
                     pProjCoord = pSRefFact.CreateProjectedCoordinateSystem(
                         pDoc.FocusMap.SpatialReference.FactoryCode)
 
                     pSRef1 = pProjCoord
                 Else
-                    ' For 4326, the corners are labelled with the same NAD83 reference they are
-                    ' projected to.
+                    ' For these geographic codes, the corners are labelled with the same NAD83
+                    ' reference they are projected to.
                     pSRef1 = pSRefGeographic
                 End If
 

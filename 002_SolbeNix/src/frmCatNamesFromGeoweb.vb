@@ -44,20 +44,20 @@ Public Class frmCatNamesFromGeoweb
             Dim bCartHasMaps As Boolean = False
             Dim bCartHasInvalids As Boolean = False
             'Now parse out layer pieces (there may be many layers in the full url this way
-            Do Until strWholeGeoWebUrl.Substring(0, 3) = "min"
+            Do Until strWholeGeoWebUrl = "" OrElse strWholeGeoWebUrl.Substring(0, 3) = "min"
                 ' InStr positions are 1-based, so each pass cuts out the piece from "layer" up to
                 ' the next "&" and keeps the text after that "&". For "layer=A&layer=B&minx=1" the
                 ' passes give "layer=A", then "layer=B", then the loop stops because the text now
-                ' starts with "min".
+                ' starts with "min". The "&" is looked for after "layer", so parameters before it
+                ' are passed over; a last layer with no "&" after it takes the rest and ends the loop.
                 intlayerPosInStr = InStr(strWholeGeoWebUrl, "layer")
-                intAmpersandPosInStr = InStr(strWholeGeoWebUrl, "&")
-                'Error could be thrown in the LINE ABOVE!!!
+                intAmpersandPosInStr = InStr(intlayerPosInStr, strWholeGeoWebUrl, "&")
                 If intAmpersandPosInStr > 0 Then
                     sLayerPiece = strWholeGeoWebUrl.Substring(intlayerPosInStr - 1, intAmpersandPosInStr - intlayerPosInStr)
                     strWholeGeoWebUrl = strWholeGeoWebUrl.Substring(intAmpersandPosInStr)
                 Else
-                    sLayerPiece = strWholeGeoWebUrl.Substring(intlayerPosInStr - 1, intAmpersandPosInStr - intlayerPosInStr)
-                    strWholeGeoWebUrl = strWholeGeoWebUrl.Substring(intAmpersandPosInStr)
+                    sLayerPiece = strWholeGeoWebUrl.Substring(intlayerPosInStr - 1)
+                    strWholeGeoWebUrl = ""
                 End If
                 'Make sure url as PELSALIA.SDE in it. Some online raster URLs may have crept in.  screen for these.
                 If sLayerPiece.Contains("PELSALIA.SDE") Then

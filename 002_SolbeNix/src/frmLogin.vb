@@ -31,8 +31,8 @@ Public Class frmLogin
 
         Dim pSDELogin As New clsSDELogin
 
-        ' An error raised in SDELogin jumps to caught before openSDEWorkspace is assigned, and
-        ' errors from testForUpdates also land in caught.
+        ' An error raised in SDELogin jumps to caught before openSDEWorkspace is assigned;
+        ' testForUpdates handles its own errors.
         openSDEWorkspace = pSDELogin.SDELogin(theUsernameTxt, thePasswordTxt)
         ' The dialog is hidden before the update check so any upgrade message box does not appear
         ' over it.
@@ -61,10 +61,11 @@ caught:
         End Try
         Dim TheRequest As System.Net.WebRequest = System.Net.WebRequest.Create("http://updates.example/geowebUpdates.html")
 
-        Dim TheResponse As System.Net.HttpWebResponse = TheRequest.GetResponse()
-        Dim TheStream As System.IO.Stream = TheResponse.GetResponseStream
-        ' Errors while reading the version line are swallowed, so the check quietly does nothing.
+        ' Errors while fetching or reading the version line are swallowed, so the check quietly does
+        ' nothing.
         Try
+            Dim TheResponse As System.Net.HttpWebResponse = TheRequest.GetResponse()
+            Dim TheStream As System.IO.Stream = TheResponse.GetResponseStream
             Dim TheStreamReader As New System.IO.StreamReader(TheStream)
             Dim latestVersion As String
             latestVersion = TheStreamReader.ReadLine()

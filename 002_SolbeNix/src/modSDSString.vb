@@ -91,7 +91,7 @@ Function IsYear(ByVal s As String) As Boolean
   nLow = Asc("0")             ' Note: Replace these (or add another) bracketing
   nEnd = Asc("9")             ' tests if you want to allow letters as well.
 
-  For nPosition = nStart To 4
+  For nPosition = nStart To Len(s)
     nAsc = Asc(Mid(s, nPosition, 1))
     If nAsc < nLow Or nAsc > nEnd Then
       IsYear = False

@@ -81,12 +81,16 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub BadLoginFormOffersTheAccountPage()
+    Public Sub UnreachableUpdatePageKeepsTheLoginAndBadLoginFormOffersTheAccountPage()
         Dim record As String = AddInTests.RecordBrowser()
-        ' Nothing answers on this port: the update page can't be reached, and the login click fails.
+        ' Nothing answers on this port: the update page can't be reached, and the login still stands.
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
         GlobalVars.FormfrmLogin = New frmLogin
-        WithDialogs(Sub() GlobalVars.FormfrmLogin.ShowDialog(), Login(User, Password),
+        WithDialogs(Sub() GlobalVars.FormfrmLogin.ShowDialog(), Login(User, Password))
+        Assert.NotNull(GlobalVars.openSDEWorkspace)
+        Assert.Null(GlobalVars.FormfrmBadLogin)
+        GlobalVars.FormfrmBadLogin = New FrmBadLogin
+        WithDialogs(Sub() GlobalVars.FormfrmBadLogin.ShowDialog(),
                     Function(f) Done(TypeOf f Is FrmBadLogin, f, Sub() GlobalVars.FormfrmBadLogin.btnCreateUsername.PerformClick()))
         WaitFor(Function() File.Exists(record) AndAlso File.ReadAllText(record) <> "")
         Assert.Equal("https://accounts.example/data/create_me.html", File.ReadAllText(record).Trim())

@@ -23,6 +23,9 @@ Public Class SearchFormTests
         Assert.Equal("3 results", Ctl(form, "lblNumberResults").Text)
         Search(form, "boston roads", All, "", All)
         Assert.Equal({"Boston Roads 2005"}, Titles(form))
+        ' Extra spaces give no empty terms, which made a query that the server rejected.
+        Search(form, " boston  roads ", All, "", All)
+        Assert.Equal({"Boston Roads 2005"}, Titles(form))
         Search(form, "", All, "Boston Massachusetts", All)
         Assert.Equal({"Boston 1890 Paper Map", "Boston Roads 2005", "Boston Orthophoto 2008"}, Titles(form))
         Search(form, "buildings", Any, "Cambridge Boston", Any)
@@ -30,6 +33,15 @@ Public Class SearchFormTests
         Search(form, "zebra", All, "", All, Dialogs.Answer("OK"))
         Assert.Equal({"No record found"}, Dialogs.Messages)
         Assert.Equal("0 results", Ctl(form, "lblNumberResults").Text)
+        ' An unreachable server is reported, not thrown out of the click.
+        Dim saved As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            Search(form, "roads", All, "", All, Dialogs.Answer("OK"))
+        Finally
+            Net.WebRequest.DefaultWebProxy = saved
+        End Try
+        Assert.StartsWith("System.Net.WebException", Dialogs.Messages.Last())
         form.Close()
     End Sub
 
@@ -50,6 +62,8 @@ Public Class SearchFormTests
         Next
         ' Paris in degrees: only the world layer overlaps it.
         Assert.Equal({"World Cities 2000"}, SpatialSearch(Map(4326, 2.2, 48.8, 2.5, 48.9)))
+        ' A map in degrees zoomed out past the poles is taken as it is, not as a projection.
+        Assert.Equal("World Cities 2000", SpatialSearch(Map(4326, -250, -120, 250, 120)).First())
     End Sub
 
     <Fact>
@@ -104,6 +118,9 @@ Public Class SearchFormTests
             Paste(geoweb, "http://geoweb.example/?layer=CORVANE.SDE.BOSTON_STREETS_2007&layer=PELSALIA.SDE.MA_TOWNS_2000&minx=-72", Dialogs.Answer("OK"))
             Assert.Equal({"RasterLayer SDE.BOSTON_ORTHO_2008", "FeatureLayer SDE.BOSTON_ROADS_2005", "FeatureLayer SDE.MA_TOWNS_2000"}, Layers(app))
             Assert.Equal(3, window.LayerList.Items.Count)
+            ' A parameter before the first layer, and a last layer with nothing after it.
+            Paste(geoweb, "http://geoweb.example/?view=cart&layer=PELSALIA.SDE.US_RIVERS_2000&layer=PELSALIA.SDE.NE_ELEVATION_2003")
+            Assert.Equal({"FeatureLayer SDE.US_RIVERS_2000", "RasterLayer SDE.NE_ELEVATION_2003"}, Layers(app).Skip(3))
             ' No layer in the link: the warning, and the form stays open until closed.
             Paste(geoweb, "http://geoweb.example/?minx=-72", Dialogs.Answer("OK"),
                   Function(f) LoginTests.Done(TypeOf f Is frmCatNamesFromGeoweb, f, AddressOf f.Hide))

@@ -30,6 +30,7 @@ Public Class SearchTests
                      form.cboPublisherChoices.Items.Cast(Of String)().OrderBy(Function(p) p))
         For Each c In {("Keyword", "boston massachusetts", "All of these terms", "Boston Orthophoto 2008|Boston Roads 2005"),
                        ("Keyword", "boston cities", "Any of these terms", "Boston Orthophoto 2008|Boston Roads 2005|World Cities 2000"),
+                       ("Keyword", " boston  cities ", "Any of these terms", "Boston Orthophoto 2008|Boston Roads 2005|World Cities 2000"),
                        ("Title", "states rivers", "All of these terms", "United States Rivers 2000"),
                        ("Catalog Name", "sde.ne*", "", "New England Elevation 2003"),
                        ("Publisher", "US Geological Survey", "All of these terms", "New England Elevation 2003|United States Rivers 2000"),
@@ -128,10 +129,14 @@ Public Class SearchTests
             Assert.Equal(True, Macro(Loader, "RunAdvancedQuery", "Place;Geometry", "massachusetts;polygon", c.Item1, "False", "False", "False"))
             Assert.Equal(c.Item2, String.Join("|", Titles()))
         Next
+        ' The default inline view holds the catalogue's columns, filesize among them.
+        LoginTests.WithDialogs(Sub() Assert.Equal(True, Macro(Loader, "RunAdvancedQuery", "Place;Geometry", "massachusetts;polygon", "AND", "False", "False")))
+        Assert.Equal("Cambridge Buildings 2010|Massachusetts Towns 2000", String.Join("|", Titles()))
         Assert.Equal("", Macro(Loader, "CombineQueries", "select 1", "select 2", "XOR"))
-        ' A row that gives no statement ends the query with its failure code.
+        ' A row that gives no statement ends the query with its failure code, in a basic query too.
         LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunAdvancedQuery", "Place;Title", "boston; ", "AND", "False", "False", "False")), D.Answer("OK"))
-        Assert.Equal("Failed to create SQL statement (code = 1)", D.Messages.Single())
+        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunBasicQuery", "Content Year", "19x5", "False", "False", "False")), D.Answer("OK"), D.Answer("OK"))
+        Assert.Equal({"Failed to create SQL statement (code = 1)", "Please enter a valid year in YYYY format.", "Failed to create SQL statement (code = 2)"}, D.Messages)
     End Sub
 
     <Fact>
@@ -145,10 +150,18 @@ Public Class SearchTests
         Assert.Equal({"SDE.NE_ELEVATION_2003", "SDE.WORLD_CITIES_2000"}, Layers())
         Assert.IsType(Of RasterLayer)(App.Map.get_Layer(0))
         Assert.IsType(Of FeatureLayer)(App.Map.get_Layer(1))
+        ' Neither raster nor vector: the vector failure is reported and False returned.
+        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro("clsGrabbingData_NET.clsGrabbingData", "GrabLayer", "SDE.NO_SUCH_LAYER", "uncertain")), D.Answer("OK"))
+        Assert.Contains("NO_SUCH_LAYER", D.Messages.Last())
         ' The map's extent over Boston in Web Mercator, projected to NAD83 for the search.
         App.Map.Extent = New Envelope With {.XMin = -7925948, .YMin = 5206024, .XMax = -7903684, .YMax = 5228627}
         App.Map.SpatialReference = New MapSpatialReference(3857)
         Assert.Equal(True, Macro(Loader, "RunMapQuery"))
+        Assert.Equal({"Boston Orthophoto 2008", "Boston Roads 2005", "Cambridge Buildings 2010", "Massachusetts Towns 2000"}, Titles())
+        ' The same area in NAD83 degrees.
+        App.Map.Extent = New Envelope With {.XMin = -71.2, .YMin = 42.3, .XMax = -71.0, .YMax = 42.45}
+        App.Map.SpatialReference = New MapSpatialReference(4269)
+        LoginTests.WithDialogs(Sub() Assert.Equal(True, Macro(Loader, "RunMapQuery")))
         Assert.Equal({"Boston Orthophoto 2008", "Boston Roads 2005", "Cambridge Buildings 2010", "Massachusetts Towns 2000"}, Titles())
         Assert.IsAssignableFrom(Of ESRI.ArcGIS.Geodatabase.IWorkspace)(Macro("clsSDELogin_NET.clsSDELogin", "SDELogin", Environment.GetEnvironmentVariable("SDE_USER"), Environment.GetEnvironmentVariable("SDE_PASSWORD")))
         Assert.Equal(True, Macro("clsSDELogin_NET.clsSDELogin", "LoginProcess"))
