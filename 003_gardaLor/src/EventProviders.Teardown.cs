@@ -1,6 +1,7 @@
 // The other partial part of the event providers whose Dispose runs a teardown declared elsewhere
 // (Finalize() or Cleanup(), or the finalizer that Dispose invokes through reflection): it unadvises every sink still held, drops the list and releases the
-// connection point, as each remove method does for its last sink.
+// connection point, as each remove method does for its last sink. The providers whose Dispose has no
+// such part call EventProviderTeardown.Run themselves.
 namespace gardaLor
 {
     using System.Collections;

@@ -230,8 +230,7 @@ namespace gardaLor
     //IDispose
     public void Dispose()
     {
-      // Only suppresses finalization; sinks that are still advised stay connected until each
-      // handler is removed.
+      EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IObjectClassEvents_SinkHelper)sinkHelper).m_dwCookie);
       GC.SuppressFinalize(this);
     }
   }

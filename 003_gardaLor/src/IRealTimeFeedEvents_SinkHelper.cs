@@ -688,10 +688,12 @@ namespace gardaLor
 		}
 
 		/// <summary>
-		/// Does not unadvise remaining sinks; only suppresses finalization.
+		/// Unadvises every sink still held and releases the connection point, as the remove methods
+		/// do for the last sink, then suppresses finalization.
 		/// </summary>
 		public void Dispose()
 		{
+			EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IRealTimeFeedEvents_SinkHelper)sinkHelper).m_dwCookie);
 			System.GC.SuppressFinalize(this);
 		}
 		#endregion

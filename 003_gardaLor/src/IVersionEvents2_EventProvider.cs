@@ -308,10 +308,12 @@ namespace gardaLor
 		}
 
 		/// <summary>
-		/// Only suppresses finalization. Sinks still advised are not unadvised here.
+		/// Unadvises every sink still held and releases the connection point, as the remove methods
+		/// do for the last sink, then suppresses finalization.
 		/// </summary>
 		public void Dispose()
 		{
+			EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IVersionEvents2_SinkHelper)sinkHelper).m_dwCookie);
 			System.GC.SuppressFinalize(this);
 		}
 		#endregion

@@ -264,11 +264,12 @@ namespace gardaLor
         }
         
         /// <summary>
-        /// This only suppresses finalization. Sinks stay advised until they are removed through the
-        /// remove_ methods.
+        /// Unadvises every sink still held and releases the connection point, as the remove methods
+        /// do for the last sink, then suppresses finalization.
         /// </summary>
         public void Dispose()
         {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((ITOCBuddyEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -891,11 +892,12 @@ namespace gardaLor
         }
         
         /// <summary>
-        /// This does not unadvise anything. Sinks remain connected until their handlers are
-        /// removed.
+        /// Unadvises every sink still held and releases the connection point, as the remove methods
+        /// do for the last sink, then suppresses finalization.
         /// </summary>
         public void Dispose()
         {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((ISceneControlEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }

@@ -224,10 +224,11 @@ namespace gardaLor {
         }
         
         /// <summary>
-        /// This only suppresses finalization. It does not unadvise helpers or release the
-        /// connection point; that happens only when the last handler is removed.
+        /// Unadvises every sink still held and releases the connection point, as the remove methods
+        /// do for the last sink, then suppresses finalization.
         /// </summary>
         public void Dispose() {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IMapEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -542,6 +543,7 @@ namespace gardaLor {
         }
         
         public void Dispose() {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IPageEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -787,6 +789,7 @@ namespace gardaLor {
         }
         
         public void Dispose() {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((IWorkspaceEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -913,6 +916,7 @@ namespace gardaLor {
         }
         
         public void Dispose() {
+            EventProviderTeardown.Run(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, sinkHelper => ((ISelectionEvents_SinkHelper)sinkHelper).m_dwCookie);
             System.GC.SuppressFinalize(this);
         }
     }

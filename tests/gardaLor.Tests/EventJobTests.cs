@@ -5,7 +5,6 @@ namespace gardaLor.Tests
     using System;
     using System.Linq;
     using System.Reflection;
-    using System.Runtime.InteropServices;
     using Xunit;
 
     public class EventJobTests
@@ -98,10 +97,7 @@ namespace gardaLor.Tests
         [Fact]
         public void DisposeUnadvisesEverySink()
         {
-            var eventInterfaces = Events.Interfaces.Where(t => t.GetCustomAttribute<ComEventInterfaceAttribute>().EventProvider
-                .GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly).Any(m => m.Name == "Finalize" || m.Name == "Cleanup")).ToList();
-            Assert.NotEmpty(eventInterfaces);
-            foreach (Type eventInterface in eventInterfaces)
+            foreach (Type eventInterface in Events.Interfaces)
             {
                 var events = new Events(eventInterface);
                 foreach (string name in events.Names) events.Add(name, 1);
