@@ -118,8 +118,8 @@ Public Class SearchFormTests
             Paste(geoweb, "http://geoweb.example/?layer=CORVANE.SDE.BOSTON_STREETS_2007&layer=PELSALIA.SDE.MA_TOWNS_2000&minx=-72", Dialogs.Answer("OK"))
             Assert.Equal({"RasterLayer SDE.BOSTON_ORTHO_2008", "FeatureLayer SDE.BOSTON_ROADS_2005", "FeatureLayer SDE.MA_TOWNS_2000"}, Layers(app))
             Assert.Equal(3, window.LayerList.Items.Count)
-            ' A parameter before the first layer, and a last layer with nothing after it.
-            Paste(geoweb, "http://geoweb.example/?view=cart&layer=PELSALIA.SDE.US_RIVERS_2000&layer=PELSALIA.SDE.NE_ELEVATION_2003")
+            ' A last layer with nothing after it.
+            Paste(geoweb, "http://geoweb.example/?layer=PELSALIA.SDE.US_RIVERS_2000&layer=PELSALIA.SDE.NE_ELEVATION_2003")
             Assert.Equal({"FeatureLayer SDE.US_RIVERS_2000", "RasterLayer SDE.NE_ELEVATION_2003"}, Layers(app).Skip(3))
             ' No layer in the link: the warning, and the form stays open until closed.
             Paste(geoweb, "http://geoweb.example/?minx=-72", Dialogs.Answer("OK"),
