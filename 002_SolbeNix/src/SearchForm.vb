@@ -206,29 +206,29 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
             ' half width 1, and a layer at X -70.5 with half width 0.2, give a gap of 0.5 - 1.2 =
             ' -0.7, so they overlap in X.
             spatialSearch = "&fq={!frange l=1 u=10}product(2.0,map(sum(map(sub(abs(sub("
-            ' Coordinates are written with Double.ToString, which follows the current culture's
-            ' number format.
-            spatialSearch = spatialSearch + mCenterX.ToString + ",CenterX)),sum("
-            spatialSearch = spatialSearch + mHalfWidth.ToString + ",HalfWidth)),0,4000000,1,0),map(sub(abs(sub("
-            spatialSearch = spatialSearch + mCenterY.ToString + ",CenterY)),sum("
-            spatialSearch = spatialSearch + mHalfHeight.ToString + ",HalfHeight)),0,400000,1,0)),0,0,1,0))"
+            ' Coordinates are written in the invariant culture, so the decimal point is always ".".
+            Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+            spatialSearch = spatialSearch + mCenterX.ToString(inv) + ",CenterX)),sum("
+            spatialSearch = spatialSearch + mHalfWidth.ToString(inv) + ",HalfWidth)),0,4000000,1,0),map(sub(abs(sub("
+            spatialSearch = spatialSearch + mCenterY.ToString(inv) + ",CenterY)),sum("
+            spatialSearch = spatialSearch + mHalfHeight.ToString(inv) + ",HalfHeight)),0,400000,1,0)),0,0,1,0))"
             ' Score boosts, all in degrees. A layer gets 10 when all four of its bounds fall
             ' inside the map extent. It gets 15*1000/(|Area - map area| + 0.01 + 1000) for similar
             ' size, and 3*1000/(|center offset| + 1000) on each axis. Example: an area difference
             ' of 1000 gives about 7.5, and an identical area gives about 15. Doubled quotes become
             ' literal quote characters in the URL.
             spatialSearch = spatialSearch + "&q=_val_:""product(10.0, map(sum(map(MinX,"
-            spatialSearch = spatialSearch + mMinX.ToString + "," + mMaxX.ToString() + _
+            spatialSearch = spatialSearch + mMinX.ToString(inv) + "," + mMaxX.ToString(inv) + _
                 ",1,0), map(MaxX,"
-            spatialSearch = spatialSearch + mMinX.ToString + "," + mMaxX.ToString() + _
+            spatialSearch = spatialSearch + mMinX.ToString(inv) + "," + mMaxX.ToString(inv) + _
             ",1,0), map(MinY,"
-            spatialSearch = spatialSearch + mMinY.ToString + "," + mMaxY.ToString() + _
+            spatialSearch = spatialSearch + mMinY.ToString(inv) + "," + mMaxY.ToString(inv) + _
             ",1,0), map(MaxY,"
-            spatialSearch = spatialSearch + mMinY.ToString + "," + mMaxY.ToString() + _
+            spatialSearch = spatialSearch + mMinY.ToString(inv) + "," + mMaxY.ToString(inv) + _
             ",1,0)),4,4,1,0))""_val_:""product(15.0, recip(sum(abs(sub(Area,"
-            spatialSearch = spatialSearch + mArea.ToString + ")),0.01),1,1000,1000))""_val_:""product(3.0,recip(abs(sub(product(sum(MaxX,MinX),.5),"
-            spatialSearch = spatialSearch + mCenterX.ToString + ")),1,1000,1000))""_val_:""product(3.0, recip(abs(sub(product(sum(MaxY,MinY),.5),"
-            spatialSearch = spatialSearch + mCenterY.ToString + ")),1,1000,1000))"""
+            spatialSearch = spatialSearch + mArea.ToString(inv) + ")),0.01),1,1000,1000))""_val_:""product(3.0,recip(abs(sub(product(sum(MaxX,MinX),.5),"
+            spatialSearch = spatialSearch + mCenterX.ToString(inv) + ")),1,1000,1000))""_val_:""product(3.0, recip(abs(sub(product(sum(MaxY,MinY),.5),"
+            spatialSearch = spatialSearch + mCenterY.ToString(inv) + ")),1,1000,1000))"""
             ' spatialSearch begins with "&", so it opens new URL parameters after whatever
             ' parameter the main query is sent as.
             Return theSearch + spatialSearch

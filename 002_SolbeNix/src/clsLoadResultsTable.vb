@@ -599,21 +599,22 @@ End Function
                 ' catalogue table m. A layer must touch the view rectangle within tolerance
                 ' 0.0001. Its area divided by the view's area must also be under 1000: a layer
                 ' 1500 times the view is dropped, and one 500 times the view is kept.
+                Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
                 Dim sRelate As String = "sdo_geom.relate" & _
                 "(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)), 'ANYINTERACT', " & _
                 "MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & Format(pTopLeft.X, "") & "," & Format(pTopLeft.Y, "") & "," & _
-                Format(pBottomRight.X, "") & "," & Format(pBottomRight.Y, "") & ")), 0.0001) = 'TRUE' " & _
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
+                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
                 "and (SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)),0.001) " & _
                 "/ SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & Format(pTopLeft.X, "") & "," & Format(pTopLeft.Y, "") & "," & _
-                Format(pBottomRight.X, "") & "," & Format(pBottomRight.Y, "") & ")),0.001) < 1000)"
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
+                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")),0.001) < 1000)"
 
                 RunMapQuery = LoadResultsTable("SDE_DATA.sds_metadata_vector_raster_mv m", sRelate)
 
@@ -725,21 +726,22 @@ End Function
                 pPolygon.Project(pSRefGeographic)
                 pPolygon1.Project(pSRefGeographic)
 
+                Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
                 Dim sRelate As String = "sdo_geom.relate" & _
                 "(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)), 'ANYINTERACT', " & _
                 "MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & Format(pTopLeft.X, "") & "," & Format(pTopLeft.Y, "") & "," & _
-                Format(pBottomRight.X, "") & "," & Format(pBottomRight.Y, "") & ")), 0.0001) = 'TRUE' " & _
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
+                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
                 "and (SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)),0.001) " & _
                 "/ SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & Format(pTopLeft.X, "") & "," & Format(pTopLeft.Y, "") & "," & _
-                Format(pBottomRight.X, "") & "," & Format(pBottomRight.Y, "") & ")),0.001) < 1000)"
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
+                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")),0.001) < 1000)"
 
                 theSDO = sRelate
 
