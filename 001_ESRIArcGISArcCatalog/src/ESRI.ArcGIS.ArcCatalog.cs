@@ -11,7 +11,7 @@ namespace ESRI.ArcGIS.ArcCatalog
     /// reordering or inserting one makes callers hit the wrong slot. Unlike the dispatch form, it
     /// has no VBAReset.
     /// </summary>
-    [ComImport, InterfaceType((short)1), Guid("C7A4B69C-62E7-11D2-8D47-080009EE4E51"), TypeLibType((short)0x100)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("C7A4B69C-62E7-11D2-8D47-080009EE4E51"), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
     public interface IGxDocumentEvents
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -34,7 +34,7 @@ namespace ESRI.ArcGIS.ArcCatalog
     /// Dispatch counterpart; its type-library flags add dispatchable to the automation flag set on
     /// the vtable interface.
     /// </summary>
-    [ComImport, TypeLibType((short)0x1100), Guid("9D0DD4E7-62E7-11D2-8D47-080009EE4E51")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FOleAutomation), Guid("9D0DD4E7-62E7-11D2-8D47-080009EE4E51")]
     public interface IGxDocumentEventsDisp
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
