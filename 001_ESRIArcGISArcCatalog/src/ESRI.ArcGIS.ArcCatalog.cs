@@ -94,39 +94,39 @@ namespace ESRI.ArcGIS.ArcCatalog
     [ComEventInterface(typeof(IApplicationStatusEvents), typeof(IApplicationStatusEvents_EventProvider)), ComVisible(false)]
     public interface IApplicationStatusEvents_Event
     {
-        void add_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1);
-        void remove_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1);
+        void add_Initialized(IApplicationStatusEvents_InitializedEventHandler handler);
+        void remove_Initialized(IApplicationStatusEvents_InitializedEventHandler handler);
     }
 
     [ComEventInterface(typeof(IGxDocumentEvents), typeof(IGxDocumentEvents_EventProvider)), ComVisible(false)]
     public interface IGxDocumentEvents_Event
     {
-        void add_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler A_1);
-        void remove_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler A_1);
-        void add_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler A_1);
-        void remove_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler A_1);
-        void add_NewDocument(IGxDocumentEvents_NewDocumentEventHandler A_1);
-        void remove_NewDocument(IGxDocumentEvents_NewDocumentEventHandler A_1);
-        void add_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler A_1);
-        void remove_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler A_1);
-        void add_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler A_1);
-        void remove_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler A_1);
+        void add_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler handler);
+        void remove_ActiveViewChanged(IGxDocumentEvents_ActiveViewChangedEventHandler handler);
+        void add_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler handler);
+        void remove_OnContextMenu(IGxDocumentEvents_OnContextMenuEventHandler handler);
+        void add_NewDocument(IGxDocumentEvents_NewDocumentEventHandler handler);
+        void remove_NewDocument(IGxDocumentEvents_NewDocumentEventHandler handler);
+        void add_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler handler);
+        void remove_OpenDocument(IGxDocumentEvents_OpenDocumentEventHandler handler);
+        void add_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler handler);
+        void remove_CloseDocument(IGxDocumentEvents_CloseDocumentEventHandler handler);
     }
 
     [ComEventInterface(typeof(IGxDocumentEventsDisp), typeof(IGxDocumentEventsDisp_EventProvider)), ComVisible(false)]
     public interface IGxDocumentEventsDisp_Event
     {
-        void add_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1);
-        void remove_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1);
-        void add_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler A_1);
-        void remove_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler A_1);
-        void add_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler A_1);
-        void remove_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler A_1);
-        void add_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler A_1);
-        void remove_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler A_1);
-        void add_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler A_1);
-        void remove_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler A_1);
-        void add_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler A_1);
-        void remove_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler A_1);
+        void add_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler handler);
+        void remove_ActiveViewChanged(IGxDocumentEventsDisp_ActiveViewChangedEventHandler handler);
+        void add_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler handler);
+        void remove_OnContextMenu(IGxDocumentEventsDisp_OnContextMenuEventHandler handler);
+        void add_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler handler);
+        void remove_NewDocument(IGxDocumentEventsDisp_NewDocumentEventHandler handler);
+        void add_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler handler);
+        void remove_OpenDocument(IGxDocumentEventsDisp_OpenDocumentEventHandler handler);
+        void add_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler handler);
+        void remove_CloseDocument(IGxDocumentEventsDisp_CloseDocumentEventHandler handler);
+        void add_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler handler);
+        void remove_VBAReset(IGxDocumentEventsDisp_VBAResetEventHandler handler);
     }
 }

@@ -68,7 +68,7 @@ namespace ESRI.ArcGIS.ArcCatalog
         /// <summary>
         /// Every call advises a new sink, so one handler added twice is called twice per event.
         /// </summary>
-        public void add_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1)
+        public void add_Initialized(IApplicationStatusEvents_InitializedEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -80,7 +80,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_InitializedDelegate += A_1;
+            aSinkHelper.m_InitializedDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -90,10 +90,10 @@ namespace ESRI.ArcGIS.ArcCatalog
         }
 
         /// <summary>
-        /// Detaches the first sink whose handler equals A_1. Nothing happens if no sink matches or
+        /// Detaches the first sink whose handler equals the one given. Nothing happens if no sink matches or
         /// nothing was ever added.
         /// </summary>
-        public void remove_Initialized(IApplicationStatusEvents_InitializedEventHandler A_1)
+        public void remove_Initialized(IApplicationStatusEvents_InitializedEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -105,7 +105,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IApplicationStatusEvents_SinkHelper aSinkHelper = (IApplicationStatusEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_InitializedDelegate != null) && (aSinkHelper.m_InitializedDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_InitializedDelegate != null) && (aSinkHelper.m_InitializedDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -132,9 +132,9 @@ namespace ESRI.ArcGIS.ArcCatalog
         #endregion
 
         #region Constructor, Destructor, and Dispose
-        public IApplicationStatusEvents_EventProvider(Object A_1)
+        public IApplicationStatusEvents_EventProvider(Object connectionPointContainer)
         {
-            m_ConnectionPointContainer = (IConnectionPointContainer)A_1;
+            m_ConnectionPointContainer = (IConnectionPointContainer)connectionPointContainer;
         }
 
         /// <summary>

@@ -45,10 +45,10 @@ namespace ESRI.ArcGIS.ArcCatalog
         /// Returns the handler's answer to the host, or false when this sink carries no
         /// context-menu handler.
         /// </summary>
-        public bool OnContextMenu(int A_1, int A_2)
+        public bool OnContextMenu(int x, int y)
         {
             if (m_OnContextMenuDelegate != null)
-                return m_OnContextMenuDelegate(A_1, A_2);
+                return m_OnContextMenuDelegate(x, y);
 
             return false;
         }
@@ -135,7 +135,7 @@ namespace ESRI.ArcGIS.ArcCatalog
         /// Every call advises a fresh sink. Adding the same handler twice gives two host
         /// connections and two calls per event, and each remove detaches only one of them.
         /// </summary>
-        public void add_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1)
+        public void add_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_ActiveViewChangedEventHandler handler)
         {
 			// Add and remove lock on the provider itself, so the list, the connection point and
 			// the cookies always change together.
@@ -151,7 +151,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             // reaches a null delegate and is ignored.
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_ActiveViewChangedDelegate += A_1;
+            aSinkHelper.m_ActiveViewChangedDelegate += handler;
             // If Advise throws, the sink is never listed and nothing has to be undone.
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
@@ -162,11 +162,11 @@ namespace ESRI.ArcGIS.ArcCatalog
         }
 
         /// <summary>
-        /// Detaches the first sink whose handler equals A_1. Delegate equality compares target and
+        /// Detaches the first sink whose handler equals the one given. Delegate equality compares target and
         /// method, so a new delegate for the same method matches. Removing a handler that was never
         /// added, or removing before any add, does nothing.
         /// </summary>
-        public void remove_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_ActiveViewChangedEventHandler A_1)
+        public void remove_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_ActiveViewChangedEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -181,7 +181,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_ActiveViewChangedDelegate != null) && (aSinkHelper.m_ActiveViewChangedDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_ActiveViewChangedDelegate != null) && (aSinkHelper.m_ActiveViewChangedDelegate.Equals(handler)))
                 {
                     // The sink leaves the list before Unadvise runs, so if Unadvise throws, a
                     // later remove will not find it again.
@@ -207,7 +207,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OnContextMenuEventHandler A_1)
+        public void add_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OnContextMenuEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -219,7 +219,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_OnContextMenuDelegate += A_1;
+            aSinkHelper.m_OnContextMenuDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -232,7 +232,7 @@ namespace ESRI.ArcGIS.ArcCatalog
         /// Same rules as the other removes: only the first equal handler goes, and the last removal
         /// releases the connection point.
         /// </summary>
-        public void remove_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OnContextMenuEventHandler A_1)
+        public void remove_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OnContextMenuEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -244,7 +244,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_OnContextMenuDelegate != null) && (aSinkHelper.m_OnContextMenuDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_OnContextMenuDelegate != null) && (aSinkHelper.m_OnContextMenuDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -265,7 +265,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_NewDocumentEventHandler A_1)
+        public void add_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_NewDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -277,7 +277,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_NewDocumentDelegate += A_1;
+            aSinkHelper.m_NewDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -286,7 +286,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_NewDocumentEventHandler A_1)
+        public void remove_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_NewDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -298,7 +298,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_NewDocumentDelegate != null) && (aSinkHelper.m_NewDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_NewDocumentDelegate != null) && (aSinkHelper.m_NewDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -319,7 +319,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OpenDocumentEventHandler A_1)
+        public void add_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OpenDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -331,7 +331,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_OpenDocumentDelegate += A_1;
+            aSinkHelper.m_OpenDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -340,7 +340,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OpenDocumentEventHandler A_1)
+        public void remove_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_OpenDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -352,7 +352,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_OpenDocumentDelegate != null) && (aSinkHelper.m_OpenDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_OpenDocumentDelegate != null) && (aSinkHelper.m_OpenDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -373,7 +373,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_CloseDocumentEventHandler A_1)
+        public void add_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_CloseDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -385,7 +385,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_CloseDocumentDelegate += A_1;
+            aSinkHelper.m_CloseDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -394,7 +394,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_CloseDocumentEventHandler A_1)
+        public void remove_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_CloseDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -406,7 +406,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_CloseDocumentDelegate != null) && (aSinkHelper.m_CloseDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_CloseDocumentDelegate != null) && (aSinkHelper.m_CloseDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -427,7 +427,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_VBAReset(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_VBAResetEventHandler A_1)
+        public void add_VBAReset(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_VBAResetEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -439,7 +439,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_VBAResetDelegate += A_1;
+            aSinkHelper.m_VBAResetDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -448,7 +448,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_VBAReset(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_VBAResetEventHandler A_1)
+        public void remove_VBAReset(ESRI.ArcGIS.ArcCatalog.IGxDocumentEventsDisp_VBAResetEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -460,7 +460,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEventsDisp_SinkHelper aSinkHelper = (IGxDocumentEventsDisp_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_VBAResetDelegate != null) && (aSinkHelper.m_VBAResetDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_VBAResetDelegate != null) && (aSinkHelper.m_VBAResetDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -486,12 +486,12 @@ namespace ESRI.ArcGIS.ArcCatalog
 
         #region Constructor, Destructor, and Dispose
         /// <summary>
-        /// A_1 must implement IConnectionPointContainer or the cast throws InvalidCastException.
+        /// The argument must implement IConnectionPointContainer or the cast throws InvalidCastException.
         /// Nothing is connected to the host until the first add.
         /// </summary>
-        public IGxDocumentEventsDisp_EventProvider(Object A_1)
+        public IGxDocumentEventsDisp_EventProvider(Object connectionPointContainer)
         {
-            m_ConnectionPointContainer = (IConnectionPointContainer)A_1;
+            m_ConnectionPointContainer = (IConnectionPointContainer)connectionPointContainer;
         }
 
         /// <summary>

@@ -38,14 +38,14 @@ namespace ESRI.ArcGIS.ArcCatalog
         }
 
         /// <summary>
-        /// A_3 is passed on as an out argument, so the handler must assign it, and that value goes
-        /// back to the host. With no handler, A_3 keeps what the host passed in.
+        /// handled is passed on as an out argument, so the handler must assign it, and that value goes
+        /// back to the host. With no handler, handled keeps what the host passed in.
         /// </summary>
-        public void OnContextMenu(int A_1, int A_2, ref bool A_3)
+        public void OnContextMenu(int x, int y, ref bool handled)
         {
             if (m_OnContextMenuDelegate != null)
             {
-                m_OnContextMenuDelegate(A_1, A_2, out A_3);
+                m_OnContextMenuDelegate(x, y, out handled);
                 return;
             }
         }
@@ -121,7 +121,7 @@ namespace ESRI.ArcGIS.ArcCatalog
         /// Each call advises a separate sink. Adding one handler twice means two calls per event
         /// and two removes to detach it.
         /// </summary>
-        public void add_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_ActiveViewChangedEventHandler A_1)
+        public void add_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_ActiveViewChangedEventHandler handler)
         {
 			// Locking on the provider keeps the list, the connection point and the cookies
 			// consistent between add and remove.
@@ -137,7 +137,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             // delegate and does nothing.
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_ActiveViewChangedDelegate += A_1;
+            aSinkHelper.m_ActiveViewChangedDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -147,10 +147,10 @@ namespace ESRI.ArcGIS.ArcCatalog
         }
 
         /// <summary>
-        /// Removes only the first sink whose handler equals A_1. An unknown handler, or a remove
+        /// Removes only the first sink whose handler equals the one given. An unknown handler, or a remove
         /// before any add, leaves everything as it was.
         /// </summary>
-        public void remove_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_ActiveViewChangedEventHandler A_1)
+        public void remove_ActiveViewChanged(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_ActiveViewChangedEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -164,7 +164,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_ActiveViewChangedDelegate != null) && (aSinkHelper.m_ActiveViewChangedDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_ActiveViewChangedDelegate != null) && (aSinkHelper.m_ActiveViewChangedDelegate.Equals(handler)))
                 {
                     // The sink is unlisted before Unadvise, so a throwing Unadvise does not leave
                     // it in the list.
@@ -189,7 +189,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OnContextMenuEventHandler A_1)
+        public void add_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OnContextMenuEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -201,7 +201,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_OnContextMenuDelegate += A_1;
+            aSinkHelper.m_OnContextMenuDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -210,7 +210,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OnContextMenuEventHandler A_1)
+        public void remove_OnContextMenu(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OnContextMenuEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -222,7 +222,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_OnContextMenuDelegate != null) && (aSinkHelper.m_OnContextMenuDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_OnContextMenuDelegate != null) && (aSinkHelper.m_OnContextMenuDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -243,7 +243,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_NewDocumentEventHandler A_1)
+        public void add_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_NewDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -255,7 +255,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_NewDocumentDelegate += A_1;
+            aSinkHelper.m_NewDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -264,7 +264,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_NewDocumentEventHandler A_1)
+        public void remove_NewDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_NewDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -276,7 +276,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_NewDocumentDelegate != null) && (aSinkHelper.m_NewDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_NewDocumentDelegate != null) && (aSinkHelper.m_NewDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -297,7 +297,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OpenDocumentEventHandler A_1)
+        public void add_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OpenDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -309,7 +309,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_OpenDocumentDelegate += A_1;
+            aSinkHelper.m_OpenDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -318,7 +318,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OpenDocumentEventHandler A_1)
+        public void remove_OpenDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_OpenDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -330,7 +330,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_OpenDocumentDelegate != null) && (aSinkHelper.m_OpenDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_OpenDocumentDelegate != null) && (aSinkHelper.m_OpenDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -351,7 +351,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void add_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_CloseDocumentEventHandler A_1)
+        public void add_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_CloseDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -363,7 +363,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             int cookie;
             m_ConnectionPoint.Advise(aSinkHelper, out cookie);
             aSinkHelper.m_dwCookie = cookie;
-            aSinkHelper.m_CloseDocumentDelegate += A_1;
+            aSinkHelper.m_CloseDocumentDelegate += handler;
             m_aEventSinkHelpers.Add(aSinkHelper);
 			}
 			finally
@@ -372,7 +372,7 @@ namespace ESRI.ArcGIS.ArcCatalog
 			}
         }
 
-        public void remove_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_CloseDocumentEventHandler A_1)
+        public void remove_CloseDocument(ESRI.ArcGIS.ArcCatalog.IGxDocumentEvents_CloseDocumentEventHandler handler)
         {
 			System.Threading.Monitor.Enter(this);
 			try
@@ -384,7 +384,7 @@ namespace ESRI.ArcGIS.ArcCatalog
             {
                 IGxDocumentEvents_SinkHelper aSinkHelper = (IGxDocumentEvents_SinkHelper)m_aEventSinkHelpers[i];
 
-                if ((aSinkHelper.m_CloseDocumentDelegate != null) && (aSinkHelper.m_CloseDocumentDelegate.Equals(A_1)))
+                if ((aSinkHelper.m_CloseDocumentDelegate != null) && (aSinkHelper.m_CloseDocumentDelegate.Equals(handler)))
                 {
                     m_aEventSinkHelpers.RemoveAt(i);
                     m_ConnectionPoint.Unadvise(aSinkHelper.m_dwCookie);
@@ -410,11 +410,11 @@ namespace ESRI.ArcGIS.ArcCatalog
 
         #region Constructor, Destructor, and Dispose
         /// <summary>
-        /// A_1 must implement IConnectionPointContainer or the cast throws.
+        /// The argument must implement IConnectionPointContainer or the cast throws.
         /// </summary>
-        public IGxDocumentEvents_EventProvider(Object A_1)
+        public IGxDocumentEvents_EventProvider(Object connectionPointContainer)
         {
-            m_ConnectionPointContainer = (IConnectionPointContainer)A_1;
+            m_ConnectionPointContainer = (IConnectionPointContainer)connectionPointContainer;
         }
 
         /// <summary>
