@@ -11,7 +11,7 @@ namespace gardaLor
     /// ClassInterface 0 (None) means no class interface is generated, so callers reach the object
     /// only through the interfaces listed after the colon.
     /// </summary>
-    [ComImport, Guid("C266B2A5-BD6D-4E5B-A6CF-41F8C1F1228E"), TypeLibType((short) 2), ClassInterface((short) 0)]
+    [ComImport, Guid("C266B2A5-BD6D-4E5B-A6CF-41F8C1F1228E"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class ArcMapEventsListenerClass : ArcMapEventsListener, ArcMapEvents_Event, IEventListenerHelper
     {
         /// <summary>
@@ -71,7 +71,7 @@ namespace gardaLor
     /// at load time, or the type cannot be loaded. The string ends in "\0\0" because the attribute
     /// takes a null-separated list ending with a double null; here it names one interface.
     /// </summary>
-    [ComImport, Guid("AD56F818-A618-4F71-B985-6B63818DD205"), ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Carto.ILayerEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, Guid("AD56F818-A618-4F71-B985-6B63818DD205"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), ComSourceInterfaces("ESRI.ArcGIS.Carto.ILayerEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class LayerEventsListenerClass : LayerEventsListener, ILayerEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -88,7 +88,7 @@ namespace gardaLor
         public virtual extern void remove_VisibilityChanged(ILayerEvents_VisibilityChangedEventHandler value);
     }
 
-    [ComImport, Guid("8D966159-26E5-410B-828A-940D42C794A6"), ClassInterface((short) 0), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IMapControlEvents2, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, Guid("8D966159-26E5-410B-828A-940D42C794A6"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), ComSourceInterfaces("ESRI.ArcGIS.Controls.IMapControlEvents2, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class MapControlEvents2ListenerClass : MapControlEvents2Listener, IMapControlEvents2_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -161,7 +161,7 @@ namespace gardaLor
         public virtual extern void remove_OnMapReplaced(IMapControlEvents2_OnMapReplacedEventHandler value);
     }
 
-    [ComImport, Guid("B9A8E13E-A35F-47E3-AE0E-0CA6573FD862"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents2, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, Guid("B9A8E13E-A35F-47E3-AE0E-0CA6573FD862"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents2, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class MapEvents2ListenerClass : MapEvents2Listener, IMapEvents2_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -182,7 +182,7 @@ namespace gardaLor
         public virtual extern void remove_ActiveGraphicsLayerChanged(IMapEvents2_ActiveGraphicsLayerChangedEventHandler value);
     }
 
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents3, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("A7CCE240-40CD-43CE-9543-2D21A36765E0"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents3, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("A7CCE240-40CD-43CE-9543-2D21A36765E0"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class MapEvents3ListenerClass : MapEvents3Listener, IMapEvents3_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -203,7 +203,7 @@ namespace gardaLor
         public virtual extern void remove_EndBuildCache(IMapEvents3_EndBuildCacheEventHandler value);
     }
 
-    [ComImport, Guid("ECC47B0E-37E0-4652-A6EF-FBB289B20382"), TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0)]
+    [ComImport, Guid("ECC47B0E-37E0-4652-A6EF-FBB289B20382"), TypeLibType(TypeLibTypeFlags.FCanCreate), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface(ClassInterfaceType.None)]
     public class MapEventsListenerClass : MapEventsListener, IMapEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -224,7 +224,7 @@ namespace gardaLor
         public virtual extern void remove_FeatureClassChanged(IMapEvents_FeatureClassChangedEventHandler value);
     }
 
-    [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), Guid("458388E0-4494-4137-9028-7C954D2EC043"), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapFrameEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("458388E0-4494-4137-9028-7C954D2EC043"), ComSourceInterfaces("ESRI.ArcGIS.Carto.IMapFrameEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class MapFrameEventsListenerClass : MapFrameEventsListener, IMapFrameEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -245,7 +245,7 @@ namespace gardaLor
     /// This class has no ComSourceInterfaces attribute, unlike most of its siblings, so its events
     /// come only through the interfaces it lists after the colon.
     /// </summary>
-    [ComImport, Guid("C2423936-3060-4BAC-9239-8D9D2914AC87"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    [ComImport, Guid("C2423936-3060-4BAC-9239-8D9D2914AC87"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class MapSurroundEventsListenerClass : MapSurroundEventsListener, IMapSurroundEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -273,7 +273,7 @@ namespace gardaLor
     /// <summary>
     /// Like MapSurroundEventsListenerClass, this declares no ComSourceInterfaces attribute.
     /// </summary>
-    [ComImport, Guid("2FFE5ECA-2C2F-43D3-9F82-B6FD28FE30D9"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    [ComImport, Guid("2FFE5ECA-2C2F-43D3-9F82-B6FD28FE30D9"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class MxApplicationEventsListenerClass : MxApplicationEventsListener, MxApplicationEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -286,7 +286,7 @@ namespace gardaLor
         public virtual extern void UnadviseEvents();
     }
 
-    [ComImport, ClassInterface((short) 0), Guid("7FB84C04-18DC-48F1-A197-8039230B0512"), ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalyst.INAContextEvents, ESRI.ArcGIS.NetworkAnalyst, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("7FB84C04-18DC-48F1-A197-8039230B0512"), ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalyst.INAContextEvents, ESRI.ArcGIS.NetworkAnalyst, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class NAContextEventsListenerClass : NAContextEventsListener, INAContextEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -307,7 +307,7 @@ namespace gardaLor
         public virtual extern void remove_OnNAResultUpdated(INAContextEvents_OnNAResultUpdatedEventHandler value);
     }
 
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalysis.INetworkLoaderProgress, ESRI.ArcGIS.NetworkAnalysis, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("55C9B61D-6AC7-4816-B0E3-CF1EC4CD7DFA")]
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.NetworkAnalysis.INetworkLoaderProgress, ESRI.ArcGIS.NetworkAnalysis, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("55C9B61D-6AC7-4816-B0E3-CF1EC4CD7DFA")]
     public class NetworkLoaderProgressListenerClass : NetworkLoaderProgressListener, INetworkLoaderProgress_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -328,7 +328,7 @@ namespace gardaLor
         public virtual extern void remove_Step(INetworkLoaderProgress_StepEventHandler value);
     }
 
-    [ComImport, Guid("22ECC02B-23D6-47D7-9AAD-4C78141D75EE"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2)]
+    [ComImport, Guid("22ECC02B-23D6-47D7-9AAD-4C78141D75EE"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class ObjectClassEventsListenerClass : ObjectClassEventsListener, IObjectClassEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -353,7 +353,7 @@ namespace gardaLor
         public virtual extern void remove_OnChange(IObjectClassEvents_OnChangeEventHandler value);
     }
 
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassSchemaEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("B60F5675-6C71-4869-9506-FE0E8A20D5E7"), TypeLibType((short) 2), ClassInterface((short) 0)]
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.Geodatabase.IObjectClassSchemaEvents, ESRI.ArcGIS.Geodatabase, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), Guid("B60F5675-6C71-4869-9506-FE0E8A20D5E7"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class ObjectClassSchemaEventsListenerClass : ObjectClassSchemaEventsListener, IObjectClassSchemaEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -378,7 +378,7 @@ namespace gardaLor
         public virtual extern void remove_OnBehaviorChanged(IObjectClassSchemaEvents_OnBehaviorChangedEventHandler value);
     }
 
-    [ComImport, Guid("5A95E946-7485-4785-864C-0A5C156BCB06"), TypeLibType((short) 2), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.GeoDatabaseDistributed.IOperationProgress, ESRI.ArcGIS.GeoDatabaseDistributed, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, Guid("5A95E946-7485-4785-864C-0A5C156BCB06"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ESRI.ArcGIS.GeoDatabaseDistributed.IOperationProgress, ESRI.ArcGIS.GeoDatabaseDistributed, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class OperationProgressListenerClass : OperationProgressListener, IOperationProgress_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -395,7 +395,7 @@ namespace gardaLor
         public virtual extern void remove_Startup(IOperationProgress_StartupEventHandler value);
     }
 
-    [ComImport, TypeLibType((short) 2), Guid("7153D344-45FB-462F-A934-F6081E2A7E3D"), ClassInterface((short) 0), ComSourceInterfaces("ESRI.ArcGIS.Carto.IPageEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("7153D344-45FB-462F-A934-F6081E2A7E3D"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ESRI.ArcGIS.Carto.IPageEvents, ESRI.ArcGIS.Carto, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0")]
     public class PageEventsListenerClass : PageEventsListener, IPageEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -424,7 +424,7 @@ namespace gardaLor
         public virtual extern void remove_PageColorChanged(IPageEvents_PageColorChangedEventHandler value);
     }
 
-    [ComImport, TypeLibType((short) 2), ComSourceInterfaces("ESRI.ArcGIS.Controls.IPageLayoutControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface((short) 0), Guid("4A1C324C-D5D9-498C-B7E2-93A57ADA5C38")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), ComSourceInterfaces("ESRI.ArcGIS.Controls.IPageLayoutControlEvents, ESRI.ArcGIS.Controls, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), ClassInterface(ClassInterfaceType.None), Guid("4A1C324C-D5D9-498C-B7E2-93A57ADA5C38")]
     public class PageLayoutControlEventsListenerClass : PageLayoutControlEventsListener, IPageLayoutControlEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -501,7 +501,7 @@ namespace gardaLor
         public virtual extern void remove_OnAfterScreenDraw(IPageLayoutControlEvents_OnAfterScreenDrawEventHandler value);
     }
 
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), ClassInterface((short) 0), Guid("BCEFF158-F855-4C3E-9E10-E0C3512C5C5C")]
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterDataManagementEvents, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("BCEFF158-F855-4C3E-9E10-E0C3512C5C5C")]
     public class RasterDataManagementEventsListenerClass : RasterDataManagementEventsListener, IRasterDataManagementEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -518,7 +518,7 @@ namespace gardaLor
         public virtual extern void remove_OnEvent(IRasterDataManagementEvents_OnEventEventHandler value);
     }
 
-    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterStatus2, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType((short) 2), Guid("6302A46C-879F-47B3-8B04-6307A8DA2237"), ClassInterface((short) 0)]
+    [ComImport, ComSourceInterfaces("ESRI.ArcGIS.DataSourcesRaster.IRasterStatus2, ESRI.ArcGIS.DataSourcesRaster, Version=9.3.0.1770, Culture=neutral, PublicKeyToken=8fc3cc631e44ad86\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("6302A46C-879F-47B3-8B04-6307A8DA2237"), ClassInterface(ClassInterfaceType.None)]
     public class RasterStatus2ListenerClass : RasterStatus2Listener, IRasterStatus2_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -546,7 +546,7 @@ namespace gardaLor
     /// <summary>
     /// Also declares no ComSourceInterfaces attribute; events come only from the listed interfaces.
     /// </summary>
-    [ComImport, Guid("226FE459-B3B8-450A-87D8-870CC8C2F68D"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    [ComImport, Guid("226FE459-B3B8-450A-87D8-870CC8C2F68D"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class SxApplicationEventsListenerClass : SxApplicationEventsListener, SxApplicationEvents_Event, IEventListenerHelper
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
