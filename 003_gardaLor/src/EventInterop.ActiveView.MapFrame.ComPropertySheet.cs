@@ -721,12 +721,12 @@ namespace gardaLor
 		}
 
 		/// <summary>
-		/// The cast throws InvalidCastException if obj does not implement
+		/// The cast throws InvalidCastException if connectionPointContainer does not implement
 		/// IConnectionPointContainer; no connection point is looked up until the first add.
 		/// </summary>
-		public IActiveViewEvents_EventProvider(object obj)
+		public IActiveViewEvents_EventProvider(object connectionPointContainer)
 		{
-			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>
@@ -878,11 +878,11 @@ namespace gardaLor
 		}
 
 		/// <summary>
-		/// Throws InvalidCastException if obj does not implement IConnectionPointContainer.
+		/// Throws InvalidCastException if connectionPointContainer does not implement IConnectionPointContainer.
 		/// </summary>
-		public IMapFrameEvents_EventProvider(object obj)
+		public IMapFrameEvents_EventProvider(object connectionPointContainer)
 		{
-			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>
@@ -1028,12 +1028,12 @@ namespace gardaLor
 		}
 
 		/// <summary>
-		/// Throws InvalidCastException if obj lacks IConnectionPointContainer; the lookup is
+		/// Throws InvalidCastException if connectionPointContainer lacks IConnectionPointContainer; the lookup is
 		/// deferred to the first add.
 		/// </summary>
-		public IComPropertySheetEvents_EventProvider(object obj)
+		public IComPropertySheetEvents_EventProvider(object connectionPointContainer)
 		{
-			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>

@@ -218,9 +218,9 @@ namespace gardaLor
         /// The passed object must implement IConnectionPointContainer; if it does not, the cast
         /// throws here. No subscription is made until a handler is added.
         /// </summary>
-        public IGeoReferenceEvents_EventProvider(object pUnk)
+        public IGeoReferenceEvents_EventProvider(object connectionPointContainer)
         {
-            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(pUnk));
+            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(connectionPointContainer));
         }
         
         /// <summary>
@@ -461,9 +461,9 @@ namespace gardaLor
             }
         }
         
-        public INAContextEvents_EventProvider(object pUnk)
+        public INAContextEvents_EventProvider(object connectionPointContainer)
         {
-            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(pUnk));
+            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(connectionPointContainer));
         }
         
         public void Dispose()
@@ -1001,9 +1001,9 @@ namespace gardaLor
         /// The cast throws if the object is not a connection-point container. Subscriptions start
         /// lazily on the first add.
         /// </summary>
-        public ITransformEvents_EventProvider(object pUnk)
+        public ITransformEvents_EventProvider(object connectionPointContainer)
         {
-            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(pUnk));
+            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(connectionPointContainer));
         }
         
         /// <summary>

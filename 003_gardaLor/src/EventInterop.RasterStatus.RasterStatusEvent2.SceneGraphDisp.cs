@@ -314,12 +314,12 @@ namespace gardaLor
     }
 
     /// <summary>
-    /// Throws InvalidCastException if obj does not implement IConnectionPointContainer. No COM call
+    /// Throws InvalidCastException if connectionPointContainer does not implement IConnectionPointContainer. No COM call
     /// is made until the first add.
     /// </summary>
-    public IRasterStatusEvent2_EventProvider(object obj)
+    public IRasterStatusEvent2_EventProvider(object connectionPointContainer)
     {
-      m_ConnectionPointContainer=(System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+      m_ConnectionPointContainer=(System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
     }
 
 
@@ -1033,12 +1033,12 @@ namespace gardaLor
     }
 
     /// <summary>
-    /// Throws InvalidCastException if obj is not a connection point container. No connection is
+    /// Throws InvalidCastException if connectionPointContainer is not a connection point container. No connection is
     /// made until the first add.
     /// </summary>
-    public ISceneGraphEventsDisp_EventProvider(object obj)
+    public ISceneGraphEventsDisp_EventProvider(object connectionPointContainer)
     {
-      m_ConnectionPointContainer=(System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+      m_ConnectionPointContainer=(System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
     }
 
 

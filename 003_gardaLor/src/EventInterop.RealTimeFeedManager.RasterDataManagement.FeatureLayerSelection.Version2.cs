@@ -834,9 +834,9 @@ namespace gardaLor
 		/// Stores the event source without contacting it. The cast throws InvalidCastException here
 		/// if the object is not a connection point container.
 		/// </summary>
-		public IRealTimeFeedManagerEvents_EventProvider(object obj)
+		public IRealTimeFeedManagerEvents_EventProvider(object connectionPointContainer)
 		{
-			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>
@@ -1029,9 +1029,9 @@ namespace gardaLor
 		/// <summary>
 		/// The cast fails here if the object does not expose connection points.
 		/// </summary>
-		public IRasterDataManagementEvents_EventProvider(object obj)
+		public IRasterDataManagementEvents_EventProvider(object connectionPointContainer)
 		{
-			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>
@@ -1219,9 +1219,9 @@ namespace gardaLor
 		/// <summary>
 		/// The cast fails here if the object does not expose connection points.
 		/// </summary>
-		public IFeatureLayerSelectionEvents_EventProvider(object obj)
+		public IFeatureLayerSelectionEvents_EventProvider(object connectionPointContainer)
 		{
-			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)obj;
+			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>

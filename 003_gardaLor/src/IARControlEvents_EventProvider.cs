@@ -53,8 +53,8 @@ namespace gardaLor
         /// <summary>
         /// Adds a new delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/> to the list of EventSinkHelpers.
         /// </summary>
-        /// <param name="a">delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/></param>
-        public void add_OnMouseDown(IARControlEvents_OnMouseDownEventHandler a)
+        /// <param name="handler">delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/></param>
+        public void add_OnMouseDown(IARControlEvents_OnMouseDownEventHandler handler)
         {
             // Every add and remove method locks this same instance, so advising, list changes and
             // the release of the connection point never interleave between threads.
@@ -74,7 +74,7 @@ namespace gardaLor
                 pSinkHelper.m_dwCookie = iCookie;
                 // Only this one delegate field is set; the other delegate fields on the helper
                 // stay null, so the helper ignores every other event.
-                pSinkHelper.m_OnMouseDownDelegate = a;
+                pSinkHelper.m_OnMouseDownDelegate = handler;
                 // Adding the same delegate twice gives two helpers and two cookies, and each
                 // remove call then takes away only one of them.
                 m_aEventSinkHelpers.Add(pSinkHelper);
@@ -84,8 +84,8 @@ namespace gardaLor
         /// <summary>
         /// This method removes a delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/>
         /// </summary>
-        /// <param name="a">Delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/></param>
-        public void remove_OnMouseDown(IARControlEvents_OnMouseDownEventHandler a)
+        /// <param name="handler">Delegate of type <see cref="IARControlEvents_OnMouseDownEventHandler"/></param>
+        public void remove_OnMouseDown(IARControlEvents_OnMouseDownEventHandler handler)
         {
             // Removal locks the same instance as the add methods, so the list and the connection
             // point are not changed while an add is running.
@@ -103,7 +103,7 @@ namespace gardaLor
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
                         // Helpers made for other event kinds have a null field for this event and
                         // are skipped; Equals matches a delegate with the same target and method.
-                        if ((pSink.m_OnMouseDownDelegate != null) && (pSink.m_OnMouseDownDelegate.Equals(a)))
+                        if ((pSink.m_OnMouseDownDelegate != null) && (pSink.m_OnMouseDownDelegate.Equals(handler)))
                         {
                             // Unsubscribe the delegate
                             m_aEventSinkHelpers.RemoveAt(i);
@@ -136,7 +136,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown: one sink helper and one cookie for each added delegate.
         /// </summary>
-        public void add_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler a)
+        public void add_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler handler)
         {
             lock (this)
             {
@@ -145,7 +145,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnBeforeScreenDrawDelegate = a;
+                pSinkHelper.m_OnBeforeScreenDrawDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -154,7 +154,7 @@ namespace gardaLor
         /// Same pattern as remove_OnMouseDown: the first matching helper is unadvised, and the
         /// connection point is released when the list becomes empty.
         /// </summary>
-        public void remove_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler a)
+        public void remove_OnBeforeScreenDraw(IARControlEvents_OnBeforeScreenDrawEventHandler handler)
         {
             lock (this)
             {
@@ -164,7 +164,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnBeforeScreenDrawDelegate != null) && (pSink.m_OnBeforeScreenDrawDelegate.Equals(a)))
+                        if ((pSink.m_OnBeforeScreenDrawDelegate != null) && (pSink.m_OnBeforeScreenDrawDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -184,7 +184,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the after-screen-draw field.
         /// </summary>
-        public void add_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler a)
+        public void add_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler handler)
         {
             lock (this)
             {
@@ -193,7 +193,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnAfterScreenDrawDelegate = a;
+                pSinkHelper.m_OnAfterScreenDrawDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -201,7 +201,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the after-screen-draw field.
         /// </summary>
-        public void remove_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler a)
+        public void remove_OnAfterScreenDraw(IARControlEvents_OnAfterScreenDrawEventHandler handler)
         {
             lock (this)
             {
@@ -211,7 +211,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnAfterScreenDrawDelegate != null) && (pSink.m_OnAfterScreenDrawDelegate.Equals(a)))
+                        if ((pSink.m_OnAfterScreenDrawDelegate != null) && (pSink.m_OnAfterScreenDrawDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -231,7 +231,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the document-loaded field.
         /// </summary>
-        public void add_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler a)
+        public void add_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler handler)
         {
             lock (this)
             {
@@ -240,7 +240,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnDocumentLoadedDelegate = a;
+                pSinkHelper.m_OnDocumentLoadedDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -248,7 +248,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the document-loaded field.
         /// </summary>
-        public void remove_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler a)
+        public void remove_OnDocumentLoaded(IARControlEvents_OnDocumentLoadedEventHandler handler)
         {
             lock (this)
             {
@@ -258,7 +258,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnDocumentLoadedDelegate != null) && (pSink.m_OnDocumentLoadedDelegate.Equals(a)))
+                        if ((pSink.m_OnDocumentLoadedDelegate != null) && (pSink.m_OnDocumentLoadedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -278,7 +278,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the document-unloaded field.
         /// </summary>
-        public void add_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler a)
+        public void add_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler handler)
         {
             lock (this)
             {
@@ -287,7 +287,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnDocumentUnloadedDelegate = a;
+                pSinkHelper.m_OnDocumentUnloadedDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -295,7 +295,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the document-unloaded field.
         /// </summary>
-        public void remove_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler a)
+        public void remove_OnDocumentUnloaded(IARControlEvents_OnDocumentUnloadedEventHandler handler)
         {
             lock (this)
             {
@@ -305,7 +305,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnDocumentUnloadedDelegate != null) && (pSink.m_OnDocumentUnloadedDelegate.Equals(a)))
+                        if ((pSink.m_OnDocumentUnloadedDelegate != null) && (pSink.m_OnDocumentUnloadedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -325,7 +325,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the focus-map-changed field.
         /// </summary>
-        public void add_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler a)
+        public void add_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler handler)
         {
             lock (this)
             {
@@ -334,7 +334,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnFocusARMapChangedDelegate = a;
+                pSinkHelper.m_OnFocusARMapChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -342,7 +342,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the focus-map-changed field.
         /// </summary>
-        public void remove_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler a)
+        public void remove_OnFocusARMapChanged(IARControlEvents_OnFocusARMapChangedEventHandler handler)
         {
             lock (this)
             {
@@ -352,7 +352,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnFocusARMapChangedDelegate != null) && (pSink.m_OnFocusARMapChangedDelegate.Equals(a)))
+                        if ((pSink.m_OnFocusARMapChangedDelegate != null) && (pSink.m_OnFocusARMapChangedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -372,7 +372,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the current-view-changed field.
         /// </summary>
-        public void add_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler a)
+        public void add_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler handler)
         {
             lock (this)
             {
@@ -381,7 +381,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnCurrentViewChangedDelegate = a;
+                pSinkHelper.m_OnCurrentViewChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -389,7 +389,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the current-view-changed field.
         /// </summary>
-        public void remove_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler a)
+        public void remove_OnCurrentViewChanged(IARControlEvents_OnCurrentViewChangedEventHandler handler)
         {
             lock (this)
             {
@@ -399,7 +399,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnCurrentViewChangedDelegate != null) && (pSink.m_OnCurrentViewChangedDelegate.Equals(a)))
+                        if ((pSink.m_OnCurrentViewChangedDelegate != null) && (pSink.m_OnCurrentViewChangedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -419,7 +419,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the mouse-up field.
         /// </summary>
-        public void add_OnMouseUp(IARControlEvents_OnMouseUpEventHandler a)
+        public void add_OnMouseUp(IARControlEvents_OnMouseUpEventHandler handler)
         {
             lock (this)
             {
@@ -428,7 +428,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnMouseUpDelegate = a;
+                pSinkHelper.m_OnMouseUpDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -436,7 +436,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the mouse-up field.
         /// </summary>
-        public void remove_OnMouseUp(IARControlEvents_OnMouseUpEventHandler a)
+        public void remove_OnMouseUp(IARControlEvents_OnMouseUpEventHandler handler)
         {
             lock (this)
             {
@@ -446,7 +446,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnMouseUpDelegate != null) && (pSink.m_OnMouseUpDelegate.Equals(a)))
+                        if ((pSink.m_OnMouseUpDelegate != null) && (pSink.m_OnMouseUpDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -466,7 +466,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the mouse-move field.
         /// </summary>
-        public void add_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler a)
+        public void add_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler handler)
         {
             lock (this)
             {
@@ -475,7 +475,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnMouseMoveDelegate = a;
+                pSinkHelper.m_OnMouseMoveDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -483,7 +483,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the mouse-move field.
         /// </summary>
-        public void remove_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler a)
+        public void remove_OnMouseMove(IARControlEvents_OnMouseMoveEventHandler handler)
         {
             lock (this)
             {
@@ -493,7 +493,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnMouseMoveDelegate != null) && (pSink.m_OnMouseMoveDelegate.Equals(a)))
+                        if ((pSink.m_OnMouseMoveDelegate != null) && (pSink.m_OnMouseMoveDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -513,7 +513,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the double-click field.
         /// </summary>
-        public void add_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler a)
+        public void add_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler handler)
         {
             lock (this)
             {
@@ -522,7 +522,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnDoubleClickDelegate = a;
+                pSinkHelper.m_OnDoubleClickDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -530,7 +530,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the double-click field.
         /// </summary>
-        public void remove_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler a)
+        public void remove_OnDoubleClick(IARControlEvents_OnDoubleClickEventHandler handler)
         {
             lock (this)
             {
@@ -540,7 +540,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnDoubleClickDelegate != null) && (pSink.m_OnDoubleClickDelegate.Equals(a)))
+                        if ((pSink.m_OnDoubleClickDelegate != null) && (pSink.m_OnDoubleClickDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -560,7 +560,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the key-down field.
         /// </summary>
-        public void add_OnKeyDown(IARControlEvents_OnKeyDownEventHandler a)
+        public void add_OnKeyDown(IARControlEvents_OnKeyDownEventHandler handler)
         {
             lock (this)
             {
@@ -569,7 +569,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnKeyDownDelegate = a;
+                pSinkHelper.m_OnKeyDownDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -577,7 +577,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the key-down field.
         /// </summary>
-        public void remove_OnKeyDown(IARControlEvents_OnKeyDownEventHandler a)
+        public void remove_OnKeyDown(IARControlEvents_OnKeyDownEventHandler handler)
         {
             lock (this)
             {
@@ -587,7 +587,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnKeyDownDelegate != null) && (pSink.m_OnKeyDownDelegate.Equals(a)))
+                        if ((pSink.m_OnKeyDownDelegate != null) && (pSink.m_OnKeyDownDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -607,7 +607,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as add_OnMouseDown, storing the delegate in the key-up field.
         /// </summary>
-        public void add_OnKeyUp(IARControlEvents_OnKeyUpEventHandler a)
+        public void add_OnKeyUp(IARControlEvents_OnKeyUpEventHandler handler)
         {
             lock (this)
             {
@@ -616,7 +616,7 @@ namespace gardaLor
                 int iCookie = 0;
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnKeyUpDelegate = a;
+                pSinkHelper.m_OnKeyUpDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -624,7 +624,7 @@ namespace gardaLor
         /// <summary>
         /// Same pattern as remove_OnMouseDown, matching on the key-up field.
         /// </summary>
-        public void remove_OnKeyUp(IARControlEvents_OnKeyUpEventHandler a)
+        public void remove_OnKeyUp(IARControlEvents_OnKeyUpEventHandler handler)
         {
             lock (this)
             {
@@ -634,7 +634,7 @@ namespace gardaLor
                     for (int i = 0; i < iCount; i++)
                     {
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((pSink.m_OnKeyUpDelegate != null) && (pSink.m_OnKeyUpDelegate.Equals(a)))
+                        if ((pSink.m_OnKeyUpDelegate != null) && (pSink.m_OnKeyUpDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(pSink.m_dwCookie);
@@ -654,8 +654,8 @@ namespace gardaLor
         /// <summary>
         /// Adds a new delegate of type <see cref="IARControlEvents_OnActionEventHandler"/> to the list of EventSinkHelpers.
         /// </summary>
-        /// <param name="a">delegate of type <see cref="IARControlEvents_OnActionEventHandler"/></param>
-        public void add_OnAction(IARControlEvents_OnActionEventHandler a)
+        /// <param name="handler">delegate of type <see cref="IARControlEvents_OnActionEventHandler"/></param>
+        public void add_OnAction(IARControlEvents_OnActionEventHandler handler)
         {
             lock (this)
             {
@@ -669,7 +669,7 @@ namespace gardaLor
                 // it must be kept on this helper.
                 m_ConnectionPoint.Advise(pSinkHelper, out iCookie);
                 pSinkHelper.m_dwCookie = iCookie;
-                pSinkHelper.m_OnActionDelegate = a;
+                pSinkHelper.m_OnActionDelegate = handler;
                 m_aEventSinkHelpers.Add(pSinkHelper);
             }
         }
@@ -677,8 +677,8 @@ namespace gardaLor
         /// <summary>
         /// This method removes a delegate of type <see cref="IARControlEvents_OnActionEventHandler"/>
         /// </summary>
-        /// <param name="a">Delegate of type <see cref="IARControlEvents_OnActionEventHandler"/></param>
-        public void remove_OnAction(IARControlEvents_OnActionEventHandler a)
+        /// <param name="handler">Delegate of type <see cref="IARControlEvents_OnActionEventHandler"/></param>
+        public void remove_OnAction(IARControlEvents_OnActionEventHandler handler)
         {
             lock (this)
             {
@@ -690,7 +690,7 @@ namespace gardaLor
                         IARControlEvents_SinkHelper pSink = (IARControlEvents_SinkHelper)m_aEventSinkHelpers[i];
                         // A helper belongs to one event kind only, so a null action field means
                         // this helper serves some other event.
-                        if ((pSink.m_OnActionDelegate != null) && (pSink.m_OnActionDelegate.Equals(a)))
+                        if ((pSink.m_OnActionDelegate != null) && (pSink.m_OnActionDelegate.Equals(handler)))
                         {
                             // Unsubscribe the delegate
                             m_aEventSinkHelpers.RemoveAt(i);
@@ -718,13 +718,13 @@ namespace gardaLor
         /// This constructor takes a COM object as a parameter and casts it as
         /// the connection point container so we can use its methods and access its members.
         /// </summary>
-        /// <param name="a">The COM object acting as connection point container</param>
-        public IARControlEvents_EventProvider(System.Object a)
+        /// <param name="connectionPointContainer">The COM object acting as connection point container</param>
+        public IARControlEvents_EventProvider(System.Object connectionPointContainer)
         {
             // The cast throws InvalidCastException at construction when the object does not
             // implement IConnectionPointContainer, so a bad source fails before any subscription
             // is made.
-            m_ConnectionPointContainer = (IConnectionPointContainer)a;
+            m_ConnectionPointContainer = (IConnectionPointContainer)connectionPointContainer;
         }
 
         /// <summary>

@@ -51,7 +51,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 	/// subscribed. Subscribing a handler twice therefore delivers the event twice and needs two
 	/// removals.
 	/// </summary>
-	public void add_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler_Renamed)
+	public void add_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler)
 	{
 		try
 		{
@@ -69,7 +69,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			// Keep the cookie on the sink; removal has no other way to find it.
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_ActiveViewerChangedDelegate = handler_Renamed;
+			sinkHelper.m_ActiveViewerChangedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -82,7 +82,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 	/// Removes only the first sink whose handler is equal to the given one. Extra subscriptions of
 	/// the same handler stay attached. A handler that was never added is ignored.
 	/// </summary>
-	public void remove_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler_Renamed)
+	public void remove_ActiveViewerChanged(IGlobeDisplayEvents_ActiveViewerChangedEventHandler handler)
 	{
 		try
 		{
@@ -98,7 +98,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
 					// Delegate.Equals compares target and method, so a different delegate instance
 					// wrapping the same method on the same object still matches.
-					if (sinkHelper.m_ActiveViewerChangedDelegate != null && sinkHelper.m_ActiveViewerChangedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_ActiveViewerChangedDelegate != null && sinkHelper.m_ActiveViewerChangedDelegate.Equals(handler))
 					{
 						// The sink leaves the list first. Unadvise then stops the source from
 						// calling it using the cookie saved at subscription.
@@ -127,7 +127,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 	/// <summary>
 	/// Same pattern as add_ActiveViewerChanged: one sink and one Advise per call.
 	/// </summary>
-	public void add_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler_Renamed)
+	public void add_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler)
 	{
 		try
 		{
@@ -140,7 +140,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_ViewerAddedDelegate = handler_Renamed;
+			sinkHelper.m_ViewerAddedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -153,7 +153,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 	/// Same pattern as remove_ActiveViewerChanged: removes the first matching sink and releases the
 	/// connection after the last one.
 	/// </summary>
-	public void remove_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler_Renamed)
+	public void remove_ViewerAdded(IGlobeDisplayEvents_ViewerAddedEventHandler handler)
 	{
 		try
 		{
@@ -164,7 +164,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_ViewerAddedDelegate != null && sinkHelper.m_ViewerAddedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_ViewerAddedDelegate != null && sinkHelper.m_ViewerAddedDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -185,7 +185,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler_Renamed)
+	public void add_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler)
 	{
 		try
 		{
@@ -198,7 +198,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_ViewerRemovedDelegate = handler_Renamed;
+			sinkHelper.m_ViewerRemovedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -207,7 +207,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler_Renamed)
+	public void remove_ViewerRemoved(IGlobeDisplayEvents_ViewerRemovedEventHandler handler)
 	{
 		try
 		{
@@ -218,7 +218,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_ViewerRemovedDelegate != null && sinkHelper.m_ViewerRemovedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_ViewerRemovedDelegate != null && sinkHelper.m_ViewerRemovedDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -239,7 +239,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler_Renamed)
+	public void add_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler)
 	{
 		try
 		{
@@ -252,7 +252,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_InteractionStoppedDelegate = handler_Renamed;
+			sinkHelper.m_InteractionStoppedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -261,7 +261,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler_Renamed)
+	public void remove_InteractionStopped(IGlobeDisplayEvents_InteractionStoppedEventHandler handler)
 	{
 		try
 		{
@@ -272,7 +272,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_InteractionStoppedDelegate != null && sinkHelper.m_InteractionStoppedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_InteractionStoppedDelegate != null && sinkHelper.m_InteractionStoppedDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -293,7 +293,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler_Renamed)
+	public void add_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler)
 	{
 		try
 		{
@@ -306,7 +306,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_BatchTileGenerationStartedDelegate = handler_Renamed;
+			sinkHelper.m_BatchTileGenerationStartedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -315,7 +315,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler_Renamed)
+	public void remove_BatchTileGenerationStarted(IGlobeDisplayEvents_BatchTileGenerationStartedEventHandler handler)
 	{
 		try
 		{
@@ -326,7 +326,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_BatchTileGenerationStartedDelegate != null && sinkHelper.m_BatchTileGenerationStartedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_BatchTileGenerationStartedDelegate != null && sinkHelper.m_BatchTileGenerationStartedDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -347,7 +347,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler_Renamed)
+	public void add_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler)
 	{
 		try
 		{
@@ -360,7 +360,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_BatchTileGenerationStoppedDelegate = handler_Renamed;
+			sinkHelper.m_BatchTileGenerationStoppedDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -369,7 +369,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler_Renamed)
+	public void remove_BatchTileGenerationStopped(IGlobeDisplayEvents_BatchTileGenerationStoppedEventHandler handler)
 	{
 		try
 		{
@@ -380,7 +380,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_BatchTileGenerationStoppedDelegate != null && sinkHelper.m_BatchTileGenerationStoppedDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_BatchTileGenerationStoppedDelegate != null && sinkHelper.m_BatchTileGenerationStoppedDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -404,7 +404,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 	/// <summary>
 	/// The handler's bool result is returned to the globe display through the sink's BeforeDraw.
 	/// </summary>
-	public void add_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler_Renamed)
+	public void add_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler)
 	{
 		try
 		{
@@ -417,7 +417,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_BeforeDrawDelegate = handler_Renamed;
+			sinkHelper.m_BeforeDrawDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -426,7 +426,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler_Renamed)
+	public void remove_BeforeDraw(IGlobeDisplayEvents_BeforeDrawEventHandler handler)
 	{
 		try
 		{
@@ -437,7 +437,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_BeforeDrawDelegate != null && sinkHelper.m_BeforeDrawDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_BeforeDrawDelegate != null && sinkHelper.m_BeforeDrawDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -458,7 +458,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler_Renamed)
+	public void add_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler)
 	{
 		try
 		{
@@ -471,7 +471,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_AfterDrawDelegate = handler_Renamed;
+			sinkHelper.m_AfterDrawDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -480,7 +480,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler_Renamed)
+	public void remove_AfterDraw(IGlobeDisplayEvents_AfterDrawEventHandler handler)
 	{
 		try
 		{
@@ -491,7 +491,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_AfterDrawDelegate != null && sinkHelper.m_AfterDrawDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_AfterDrawDelegate != null && sinkHelper.m_AfterDrawDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -512,7 +512,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler_Renamed)
+	public void add_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler)
 	{
 		try
 		{
@@ -525,7 +525,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_VectorOverflowDelegate = handler_Renamed;
+			sinkHelper.m_VectorOverflowDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -534,7 +534,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler_Renamed)
+	public void remove_VectorOverflow(IGlobeDisplayEvents_VectorOverflowEventHandler handler)
 	{
 		try
 		{
@@ -545,7 +545,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_VectorOverflowDelegate != null && sinkHelper.m_VectorOverflowDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_VectorOverflowDelegate != null && sinkHelper.m_VectorOverflowDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -566,7 +566,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void add_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler_Renamed)
+	public void add_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler)
 	{
 		try
 		{
@@ -579,7 +579,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 			int cookie = 0;
 			this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
 			sinkHelper.m_dwCookie = cookie;
-			sinkHelper.m_TileOverflowDelegate = handler_Renamed;
+			sinkHelper.m_TileOverflowDelegate = handler;
 			this.m_aEventSinkHelpers.Add(sinkHelper);
 		}
 		finally
@@ -588,7 +588,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		}
 	}
 
-	public void remove_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler_Renamed)
+	public void remove_TileOverflow(IGlobeDisplayEvents_TileOverflowEventHandler handler)
 	{
 		try
 		{
@@ -599,7 +599,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 				for (int i = 0;i < count;i++)
 				{
 					IGlobeDisplayEvents_SinkHelper sinkHelper = (IGlobeDisplayEvents_SinkHelper) this.m_aEventSinkHelpers[i];
-					if (sinkHelper.m_TileOverflowDelegate != null && sinkHelper.m_TileOverflowDelegate.Equals(handler_Renamed))
+					if (sinkHelper.m_TileOverflowDelegate != null && sinkHelper.m_TileOverflowDelegate.Equals(handler))
 					{
 						this.m_aEventSinkHelpers.RemoveAt(i);
 						this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);

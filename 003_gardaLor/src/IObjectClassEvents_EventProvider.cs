@@ -220,11 +220,11 @@ namespace gardaLor
 
     #region ComponentEvents Members
     //Constructor
-    public IObjectClassEvents_EventProvider(object p)
+    public IObjectClassEvents_EventProvider(object connectionPointContainer)
     {
       // The cast throws if the source object is not a connection point container; the connection
       // point itself is only looked up on the first add.
-      m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)p;
+      m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
     }
     #endregion
     //IDispose
