@@ -46,7 +46,7 @@ namespace gardaLor
             // If the container has no connection point for this IID, the out value is null. The
             // Advise call in the add_ method that follows would then fail.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSourceItf, out pConnectionPoint);
-            this.m_ConnectionPoint = ((IConnectionPoint)(pConnectionPoint));
+            this.m_ConnectionPoint = pConnectionPoint;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
@@ -321,7 +321,7 @@ namespace gardaLor
                         74,
                         215});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSourceItf, out pConnectionPoint);
-            this.m_ConnectionPoint = ((IConnectionPoint)(pConnectionPoint));
+            this.m_ConnectionPoint = pConnectionPoint;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
@@ -602,7 +602,7 @@ namespace gardaLor
                         237,
                         33});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSourceItf, out pConnectionPoint);
-            this.m_ConnectionPoint = ((IConnectionPoint)(pConnectionPoint));
+            this.m_ConnectionPoint = pConnectionPoint;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         

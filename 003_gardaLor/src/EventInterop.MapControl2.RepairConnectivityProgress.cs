@@ -24,7 +24,7 @@ namespace gardaLor
             // If the container does not expose this interface, the COM call fails here.
             // m_ConnectionPoint then stays null, so the next add tries Init again.
             m_ConnectionPointContainer.FindConnectionPoint(ref connectionPointIID, out connectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
             // Starting a new list here keeps the list and the connection point in step. Both are
             // set together and cleared together.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -52,14 +52,14 @@ namespace gardaLor
                 int pdwCookie = 0;
                 // Advise runs before the helper goes into the list. If Advise throws, nothing is
                 // recorded and the list holds no helper without a cookie.
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 // The cookie is the only handle Unadvise accepts, so it is kept on the helper that
                 // was advised.
                 sinkHelper.m_dwCookie = pdwCookie;
                 // Only this event's delegate is set. The helper's other callbacks find null
                 // delegates and do nothing, so one helper serves exactly one subscription.
                 sinkHelper.m_OnMouseDownDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -137,10 +137,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnMouseUpDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -201,10 +201,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnMouseMoveDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -263,10 +263,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnDoubleClickDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -325,10 +325,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnSelectionChangedDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -387,10 +387,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnViewRefreshedDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -449,10 +449,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnBeforeScreenDrawDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -511,10 +511,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnAfterScreenDrawDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -574,10 +574,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnAfterDrawDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -636,10 +636,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnExtentUpdatedDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -699,10 +699,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnFullExtentUpdatedDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -761,10 +761,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnOleDropDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -823,10 +823,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnKeyDownDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -885,10 +885,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnKeyUpDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -947,10 +947,10 @@ namespace gardaLor
                 IMapControlEvents2_SinkHelper sinkHelper = new IMapControlEvents2_SinkHelper();
 
                 int pdwCookie = 0;
-                m_ConnectionPoint.Advise((object)sinkHelper, out pdwCookie);
+                m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
                 sinkHelper.m_dwCookie = pdwCookie;
                 sinkHelper.m_OnMapReplacedDelegate = handler;
-                m_aEventSinkHelpers.Add((object)sinkHelper);
+                m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -1008,7 +1008,7 @@ namespace gardaLor
         public void Dispose()
         {
             this.Finalize();
-            System.GC.SuppressFinalize((object)this);
+            System.GC.SuppressFinalize(this);
         }
     }
 

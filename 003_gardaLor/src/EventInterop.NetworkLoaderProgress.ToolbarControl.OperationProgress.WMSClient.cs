@@ -34,7 +34,7 @@ namespace gardaLor
             // This throws a COMException if the container does not source this interface, leaving
             // m_ConnectionPoint null. A later add then retries Init.
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
 
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
@@ -327,7 +327,7 @@ namespace gardaLor
             // event interface.
             guid = new System.Guid(new byte[] { (byte)0x8F, (byte)0x35, (byte)0xD4, (byte)0xB7, (byte)0xBC, (byte)0x3C, (byte)0xD6, (byte)0x11, (byte)0xAA, (byte)0x9, (byte)0x0, (byte)0x10, (byte)0x4B, (byte)0xB6, (byte)0xFC, (byte)0x1C });
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
 
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
@@ -843,7 +843,7 @@ namespace gardaLor
             // interface the container sources.
             guid = new System.Guid(new byte[] { (byte)0x6F, (byte)0x4A, (byte)0x1F, (byte)0x7E, (byte)0x57, (byte)0xA8, (byte)0x5F, (byte)0x47, (byte)0x82, (byte)0xEA, (byte)0xA0, (byte)0x89, (byte)0x12, (byte)0x2D, (byte)0xBD, (byte)0xD4 });
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
 
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }

@@ -88,7 +88,7 @@ namespace gardaLor
 			// connection point.
 			System.Guid riid = new System.Guid(new byte[] {0x80, 0xf0, 0x72, 0x38, 0x32, 0xb9, 0x24, 0x4a, 0x94, 0x1d, 0x21, 0xec, 0x0d, 0x43, 0xf0, 0xb7 });
       m_ConnectionPointContainer.FindConnectionPoint(ref riid, out pCPoint);
-      m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCPoint;
+      m_ConnectionPoint=pCPoint;
       m_aEventSinkHelpers=new System.Collections.ArrayList();
     }
 
@@ -487,7 +487,7 @@ namespace gardaLor
 			// does not expose it.
 			System.Guid riid = new System.Guid(new byte[] {0x9b, 0x66, 0x1c, 0x1d, 0xde, 0x13, 0xd4, 0x11, 0x80, 0xdf, 0x00, 0xc0, 0x4f, 0xa0, 0xad, 0xf8 });
       m_ConnectionPointContainer.FindConnectionPoint(ref riid, out pCPoint);
-      m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCPoint;
+      m_ConnectionPoint=pCPoint;
       m_aEventSinkHelpers=new System.Collections.ArrayList();
     }
 

@@ -43,7 +43,7 @@ namespace gardaLor
 			// is built just above. If the source does not expose that interface, the call fails
 			// and the exception leaves the add method with nothing subscribed.
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out cp);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+			m_ConnectionPoint = cp;
 			// The list is created only here, together with the connection point. A null list
 			// therefore means no connection point is held and every remove call does nothing.
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -930,7 +930,7 @@ namespace gardaLor
 										 });
 
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out cp);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+			m_ConnectionPoint = cp;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -1120,7 +1120,7 @@ namespace gardaLor
 										 });
 
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out cp);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+			m_ConnectionPoint = cp;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

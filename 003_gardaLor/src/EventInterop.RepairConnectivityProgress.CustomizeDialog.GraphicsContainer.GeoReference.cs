@@ -18,7 +18,7 @@ namespace gardaLor {
             // Advise will hand the source a sink it cannot call.
             Guid guid = new Guid("CFA5B406-5B16-4817-86E5-BC632A7988C8");
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out cp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+            m_ConnectionPoint = cp;
             m_aEventSinkHelpers = new ArrayList();
         }
 
@@ -302,7 +302,7 @@ namespace gardaLor {
             // Must match the interface ICustomizeDialogEvents_SinkHelper implements.
             Guid guid = new Guid("6F4BA70A-55C1-4061-A29A-F2BD9C6A0B61");
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out cp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+            m_ConnectionPoint = cp;
             m_aEventSinkHelpers = new ArrayList();
         }
 
@@ -474,7 +474,7 @@ namespace gardaLor {
             // Must match the interface IGraphicsContainerEvents_SinkHelper implements.
             Guid guid = new Guid("8694707C-D4E2-4F77-A02F-D36397A8534D");
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out cp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)cp;
+            m_ConnectionPoint = cp;
             m_aEventSinkHelpers = new ArrayList();
         }
 

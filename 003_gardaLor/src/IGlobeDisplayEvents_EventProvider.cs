@@ -42,7 +42,7 @@ internal sealed partial class IGlobeDisplayEvents_EventProvider : IGlobeDisplayE
 		Guid iid = new Guid(new byte[] {199, 122, 227, 228, 138, 111, 74, 79, 183, 195, 219, 68, 55, 94, 140, 91});
 
 		this.m_ConnectionPointContainer.FindConnectionPoint(ref iid, out tempPoint);
-		this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) tempPoint;
+		this.m_ConnectionPoint = tempPoint;
 		this.m_aEventSinkHelpers = new System.Collections.ArrayList();
 	}
 

@@ -64,7 +64,7 @@ namespace gardaLor
             m_ConnectionPointContainer.FindConnectionPoint(
                 ref iid, 
                     out pConnectionPoint);
-            m_ConnectionPoint = (IConnectionPoint)pConnectionPoint;
+            m_ConnectionPoint = pConnectionPoint;
             m_aEventSinkHelpers = new ArrayList();
         }
 

@@ -21,7 +21,7 @@ namespace gardaLor
       Guid GuidIObjectClassEvents = new Guid("E53AFB0E-E6D4-11D2-9F29-00C04F6BC979");
       // Get a Reference to the connectionpoint that is managed by the connectionpoint container for the IObjectClassEvents interface
       m_ConnectionPointContainer.FindConnectionPoint(ref GuidIObjectClassEvents, out connectionPoint);
-      m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+      m_ConnectionPoint = connectionPoint;
       // Create an array for eventsinkers
       m_aEventSinkHelpers = new System.Collections.ArrayList();
     }

@@ -39,7 +39,7 @@ namespace gardaLor {
 
             // The connection point is stored only after the lookup returns. The first Advise call
             // then uses it.
-            this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            this.m_ConnectionPoint = connectionPoint;
             // A new list starts here on each Init. Sinks from an earlier, released connection are
             // not carried over, and none remain because release happens only when the list is
             // empty.

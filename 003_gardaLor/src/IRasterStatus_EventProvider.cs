@@ -31,7 +31,7 @@ namespace gardaLor
         // container exposes or no connection point is found.
         System.Guid tmpGUID = new System.Guid(new byte[] { (byte)128, (byte)203, (byte)88, (byte)108, (byte)52, (byte)88, (byte)212, (byte)17, (byte)141, (byte)155, (byte)0, (byte)192, (byte)79, (byte)91, (byte)135, (byte)178 });
         m_ConnectionPointContainer.FindConnectionPoint(ref tmpGUID, out pConnectionPoint);
-        m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pConnectionPoint;
+        m_ConnectionPoint = pConnectionPoint;
         m_aEventSinkHelpers = new System.Collections.ArrayList();
       }
     }

@@ -32,7 +32,7 @@ namespace gardaLor
             // If the container has no point for this interface the call fails and nothing below is
             // set.
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pCP);
-            m_ConnectionPoint = (IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new ArrayList();
         }
 

@@ -118,7 +118,7 @@ namespace gardaLor
         // connection point.
         System.Guid tmpGUID = new System.Guid(new byte[] { (byte)98, (byte)121, (byte)67, (byte)11, (byte)249, (byte)137, (byte)212, (byte)17, (byte)139, (byte)95, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0 });
         m_ConnectionPointContainer.FindConnectionPoint(ref tmpGUID, out pConnectionPoint);
-        m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pConnectionPoint;
+        m_ConnectionPoint = pConnectionPoint;
         m_aEventSinkHelpers = new System.Collections.ArrayList();
       }
     }

@@ -211,7 +211,7 @@ using System.Threading;
             // requested from the container.
             Guid tmpguid = new Guid(0x3424b100, 0x5836, 0x11d4, 0x8d, 0x9b, 0x00, 0xc0, 0x4f, 0x5b, 0x87, 0xb2);
             m_ConnectionPointContainer.FindConnectionPoint(ref tmpguid, out pConnectionPoint);
-            m_ConnectionPoint = (IConnectionPoint)pConnectionPoint;
+            m_ConnectionPoint = pConnectionPoint;
             m_aEventSinkHelpers = new ArrayList();
         }
 
