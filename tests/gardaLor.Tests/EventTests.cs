@@ -1,4 +1,4 @@
-// Part 003's event jobs: providers hand handlers to the source and take them back, sink helpers call
+// Part 003's event interop: providers hand handlers to the source and take them back, sink helpers call
 // their delegates, Dispose tears down, and values handed back reach the source.
 namespace gardaLor.Tests
 {
@@ -7,7 +7,7 @@ namespace gardaLor.Tests
     using System.Reflection;
     using Xunit;
 
-    public class EventJobTests
+    public class EventTests
     {
         [Theory]
         [InlineData(typeof(IActiveViewEvents_Event))]
