@@ -102,7 +102,7 @@ Public Class clsLoadResultsTable
         FormFrmResults.dgvSearchResults.Sort(FormFrmResults.dgvSearchResults.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
 
         ' Mono's DataGridView has no EditingPanel (NotImplementedException): under Mono this line is
-        ' passed over; elsewhere it runs as before.
+        ' passed over; elsewhere it disables the grid's editing panel.
         On Error Resume Next
         FormFrmResults.dgvSearchResults.EditingPanel.Enabled = False
         On Error GoTo MyError1

@@ -124,7 +124,8 @@ Public Class LoginTests
     ''' <summary>
     ''' Runs action while a timer on this thread drives the dialogs it opens: each tick hands the
     ''' newest visible form to the next step, which returns True once it has dealt with it. A dialog
-    ''' that no step takes within 20 seconds is closed, so a broken job fails instead of hanging.
+    ''' that no step takes within 20 seconds is closed, so a test whose dialog goes unanswered fails
+    ''' instead of hanging.
     ''' </summary>
     Friend Shared Sub WithDialogs(action As Action, ParamArray steps() As Func(Of Form, Boolean))
         Dim pending As New Queue(Of Func(Of Form, Boolean))(steps)

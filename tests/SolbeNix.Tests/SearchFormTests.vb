@@ -16,14 +16,13 @@ Public Class SearchFormTests
     <Fact>
     Public Sub KeywordsAndPlacesFillTheGridBestFirst()
         Dim form As SearchForm = Open(New MxApplication())
-        ' Any: every keyword may match. Without parentheses round the keyword clauses only the
-        ' last keyword was required, and only Boston Roads came back.
+        ' Any: every keyword may match on its own, so the layers with only "boston" come too.
         Search(form, "boston roads", Any, "", All)
         Assert.Equal({"Boston Roads 2005", "Boston 1890 Paper Map", "Boston Orthophoto 2008"}, Titles(form))
         Assert.Equal("3 results", Ctl(form, "lblNumberResults").Text)
         Search(form, "boston roads", All, "", All)
         Assert.Equal({"Boston Roads 2005"}, Titles(form))
-        ' Extra spaces give no empty terms, which made a query that the server rejected.
+        ' Extra spaces give no empty terms, so the query stays one that the server accepts.
         Search(form, " boston  roads ", All, "", All)
         Assert.Equal({"Boston Roads 2005"}, Titles(form))
         Search(form, "", All, "Boston Massachusetts", All)
