@@ -11,7 +11,7 @@ Imports Xunit
 ' the sample catalogue of stubs/sde/data.sql, logged in with the login of stubs/sde/login.env.
 Public Class SearchTests
     ' Its constructor clears the workspaces and login forms; its dialog steps note each message.
-    Private ReadOnly D As New LoginTests()
+    Private ReadOnly Dialogs As New LoginTests()
     Private App As New MxApplication()
     Private Const Loader As String = "clsLoadResultsTable_NET.clsLoadResultsTable"
 
@@ -42,7 +42,7 @@ Public Class SearchTests
             Assert.True(GlobalVars.FormFrmResults.Visible)
             Assert.False(GlobalVars.FormfrmBasic.Visible)
         Next
-        Assert.Empty(D.Messages)
+        Assert.Empty(Dialogs.Messages)
     End Sub
 
     <Fact>
@@ -63,11 +63,11 @@ Public Class SearchTests
                        ("Keyword", " ", "Please enter text to search for"),
                        ("Title", "zzzz", "No layers were found using the search criteria.")}
             Dim form As FrmBasic = Basic()
-            Search(form, c.Item1, c.Item2, , , , D.Answer("OK"))
-            Assert.StartsWith(c.Item3, D.Messages.Last())
+            Search(form, c.Item1, c.Item2, , , , Dialogs.Answer("OK"))
+            Assert.StartsWith(c.Item3, Dialogs.Messages.Last())
             Assert.True(form.Visible)
         Next
-        Assert.Equal(3, D.Messages.Count)
+        Assert.Equal(3, Dialogs.Messages.Count)
     End Sub
 
     <Fact>
@@ -93,8 +93,8 @@ Public Class SearchTests
         LoginTests.WithDialogs(AddressOf Basic().btnBrowse.PerformClick)
         Dim results As frmResults = GlobalVars.FormFrmResults
         Grid().ClearSelection()
-        LoginTests.WithDialogs(AddressOf results.cmdAddToMAp.PerformClick, D.Answer("OK"))
-        Assert.StartsWith("Please select one or more layers", D.Messages.Single())
+        LoginTests.WithDialogs(AddressOf results.cmdAddToMAp.PerformClick, Dialogs.Answer("OK"))
+        Assert.StartsWith("Please select one or more layers", Dialogs.Messages.Single())
         For Each row As DataGridViewRow In Grid().Rows
             row.Selected = {"Boston Orthophoto 2008", "Massachusetts Towns 2000"}.Contains(CStr(row.Cells(0).Value))
         Next
@@ -115,8 +115,8 @@ Public Class SearchTests
         App = New MxApplication()
         AppRef.Running = App
         results.Show()
-        LoginTests.WithDialogs(AddressOf results.cmdSpatialSearch.PerformClick, D.Answer("OK"))
-        Assert.StartsWith("You need to have at least one layer in your map", D.Messages.Last())
+        LoginTests.WithDialogs(AddressOf results.cmdSpatialSearch.PerformClick, Dialogs.Answer("OK"))
+        Assert.StartsWith("You need to have at least one layer in your map", Dialogs.Messages.Last())
         Assert.Equal({"PATRON.INT_A1CTRY_2000", "PATRON.US_A1STA_2000"}, Layers())
     End Sub
 
@@ -134,16 +134,16 @@ Public Class SearchTests
         Assert.Equal("Cambridge Buildings 2010|Massachusetts Towns 2000", String.Join("|", Titles()))
         Assert.Equal("", Macro(Loader, "CombineQueries", "select 1", "select 2", "XOR"))
         ' A row that gives no statement ends the query with its failure code, in a basic query too.
-        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunAdvancedQuery", "Place;Title", "boston; ", "AND", "False", "False", "False")), D.Answer("OK"))
-        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunBasicQuery", "Content Year", "19x5", "False", "False", "False")), D.Answer("OK"), D.Answer("OK"))
-        Assert.Equal({"Failed to create SQL statement (code = 1)", "Please enter a valid year in YYYY format.", "Failed to create SQL statement (code = 2)"}, D.Messages)
+        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunAdvancedQuery", "Place;Title", "boston; ", "AND", "False", "False", "False")), Dialogs.Answer("OK"))
+        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro(Loader, "RunBasicQuery", "Content Year", "19x5", "False", "False", "False")), Dialogs.Answer("OK"), Dialogs.Answer("OK"))
+        Assert.Equal({"Failed to create SQL statement (code = 1)", "Please enter a valid year in YYYY format.", "Failed to create SQL statement (code = 2)"}, Dialogs.Messages)
     End Sub
 
     <Fact>
     Public Sub ComCallableClassesAnswerByProgId()
         Assert.Equal(New Object() {1S, 3S}, {Macro(Loader, "CreateSQLQuery", "Keyword", " ", "False"), Macro(Loader, "CreateSQLQuery", "Subjects", "roads", "False")})
-        LoginTests.WithDialogs(Sub() Assert.Equal(CObj(2S), Macro(Loader, "CreateSQLQuery", "Content Year", "19x5", "False")), D.Answer("OK"))
-        Assert.Equal("Please enter a valid year in YYYY format.", D.Messages.Single())
+        LoginTests.WithDialogs(Sub() Assert.Equal(CObj(2S), Macro(Loader, "CreateSQLQuery", "Content Year", "19x5", "False")), Dialogs.Answer("OK"))
+        Assert.Equal("Please enter a valid year in YYYY format.", Dialogs.Messages.Single())
         ' Uncertain layers: raster first, then vector.
         Assert.Equal(True, Macro("clsGrabbingData_NET.clsGrabbingData", "GrabLayer", "SDE.NE_ELEVATION_2003", "uncertain"))
         Assert.Equal(True, Macro("clsGrabbingData_NET.clsGrabbingData", "GrabLayer", "SDE.WORLD_CITIES_2000", "uncertain"))
@@ -151,8 +151,8 @@ Public Class SearchTests
         Assert.IsType(Of RasterLayer)(App.Map.get_Layer(0))
         Assert.IsType(Of FeatureLayer)(App.Map.get_Layer(1))
         ' Neither raster nor vector: the vector failure is reported and False returned.
-        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro("clsGrabbingData_NET.clsGrabbingData", "GrabLayer", "SDE.NO_SUCH_LAYER", "uncertain")), D.Answer("OK"))
-        Assert.Contains("NO_SUCH_LAYER", D.Messages.Last())
+        LoginTests.WithDialogs(Sub() Assert.Equal(False, Macro("clsGrabbingData_NET.clsGrabbingData", "GrabLayer", "SDE.NO_SUCH_LAYER", "uncertain")), Dialogs.Answer("OK"))
+        Assert.Contains("NO_SUCH_LAYER", Dialogs.Messages.Last())
         ' The map's extent over Boston in Web Mercator, projected to NAD83 for the search.
         App.Map.Extent = New Envelope With {.XMin = -7925948, .YMin = 5206024, .XMax = -7903684, .YMax = 5228627}
         App.Map.SpatialReference = New MapSpatialReference(3857)
