@@ -37,8 +37,8 @@ Public Class FrmBasic
     Dim myLoadResultsTable As clsLoadResultsTable
     Dim myStats As New clsLoadResultsTable
     Dim retries440 As Integer
-    ' CheckState 1 is Checked; an indeterminate state counts as not checked.
-    If chkUseSpatialSearch.CheckState = 1 Then
+    ' An indeterminate state counts as not checked.
+    If chkUseSpatialSearch.CheckState = CheckState.Checked Then
         strSearchDetailText = Me.txtSearchText.Text & ", " & Me.cboSearchType.Text & ", Spatial Search Enabled"
     Else
         strSearchDetailText = Me.txtSearchText.Text & ", " & Me.cboSearchType.Text
@@ -56,12 +56,12 @@ Public Class FrmBasic
         ' Both year types share this check, and a failure exits before any Last* field or query is
         ' touched.
         If Not IsYear(Me.txtSearchText.Text) Then
-            MsgBox("Please enter a valid year in YYYY format.", 48 + 0, "Error: Invalid Year")
+            MsgBox("Please enter a valid year in YYYY format.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error: Invalid Year")
             Exit Sub
         End If
       Case Is = "Publication Year"
         If Not IsYear(Me.txtSearchText.Text) Then
-            MsgBox("Please enter a valid year in YYYY format.", 48 + 0, "Error: Invalid Year")
+            MsgBox("Please enter a valid year in YYYY format.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error: Invalid Year")
             Exit Sub
         End If
     End Select
@@ -122,7 +122,7 @@ ErrorHandler:
       FormFrmResults.TopMost = True
       FormFrmResults.Show()
     Catch ex As Exception
-      MsgBox(ex.ToString, 16, "Contact " & HelpEmail & " with error")
+      MsgBox(ex.ToString, MsgBoxStyle.Critical, "Contact " & HelpEmail & " with error")
     End Try
   End Sub
   Private Sub btnAdvancedSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnAdvancedSearch.Click
@@ -224,7 +224,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -247,7 +247,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -270,7 +270,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -292,7 +292,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -315,7 +315,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -338,7 +338,7 @@ ErrorHandler:
         Me.lblUseGeometryToo.Visible = True
         Me.chkUseGeometryToo.Enabled = True
         Me.chkUseGeometryToo.Visible = True
-        If Me.chkUseGeometryToo.CheckState = 1 Then
+        If Me.chkUseGeometryToo.CheckState = CheckState.Checked Then
           Me.cboGeometryChoices.Left = 592
           Me.cboGeometryChoices.Top = 142
           Me.cboGeometryChoices.Visible = True
@@ -368,7 +368,7 @@ ErrorHandler:
     End Select
   End Sub
   Private Sub chkUseGeometryToo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUseGeometryToo.CheckedChanged
-    If chkUseGeometryToo.CheckState = 1 Then
+    If chkUseGeometryToo.CheckState = CheckState.Checked Then
       Me.cboGeometryChoices.Left = 592
       Me.cboGeometryChoices.Top = 142
       Me.cboGeometryChoices.Visible = True
