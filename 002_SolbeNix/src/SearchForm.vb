@@ -357,7 +357,7 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
             ' Any failure unchecks the spatial box and sets ShowStopper, so neither this search
             ' nor any later one is sent. The factory code appears only if the source reference had
             ' been built.
-            MsgBox("Projection code: " + If(esriFrom_SR Is Nothing, "", esriFrom_SR.FactoryCode.ToString) + (Chr(13) + (Chr(10) + ex.ToString)), vbCritical, "Please copy error text and forward to " & GlobalVars.HelpEmail)
+            MsgBox("Projection code: " + If(esriFrom_SR Is Nothing, "", esriFrom_SR.FactoryCode.ToString) + (vbCr + (vbLf + ex.ToString)), vbCritical, "Please copy error text and forward to " & GlobalVars.HelpEmail)
             chkUseSpatialSearch.CheckState = CheckState.Unchecked
             ShowStopper = True
             Return False

@@ -29,12 +29,12 @@ Public Function StripExtraWhiteSpace(ByVal s As String) As String
 
   ' Control characters become spaces so the Split below treats them as word breaks.
   s = Replace(s, vbCr, " ")
-  s = Replace(s, Chr(10), " ")
-  s = Replace(s, Chr(9), " ")
-  s = Replace(s, Chr(0), " ")
-  s = Replace(s, Chr(8), " ")
-  s = Replace(s, Chr(12), " ")
-  s = Replace(s, Chr(11), " ")
+  s = Replace(s, vbLf, " ")
+  s = Replace(s, vbTab, " ")
+  s = Replace(s, vbNullChar, " ")
+  s = Replace(s, vbBack, " ")
+  s = Replace(s, vbFormFeed, " ")
+  s = Replace(s, vbVerticalTab, " ")
 
   s = Trim(s)
 
