@@ -251,7 +251,6 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
             ' The IApplication is obtained once through the AppRef ProgID and kept in GlobalVars
             ' for later calls.
             If GlobalVars.theAppReference Is Nothing Then
-                Dim type As Type = Nothing
                 Dim obj As Object = Nothing
 
                 obj = CreateObject("esriFramework.AppRef")

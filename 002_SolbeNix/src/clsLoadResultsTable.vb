@@ -461,7 +461,6 @@ End Function
                 ' AppRef gives the running ArcMap application. It is created once and kept in
                 ' theAppReference for later calls.
                 If theAppReference Is Nothing Then
-                    Dim pType As Type
                     Dim pObj As Object
                     pObj = CreateObject("esriFramework.AppRef")
                     theAppReference = pObj
@@ -496,7 +495,6 @@ End Function
         'This is called when running a Spatial search
         Try
             If theAppReference Is Nothing Then
-                Dim pType As Type
                 Dim pObj As Object
                 pObj = CreateObject("esriFramework.AppRef")
                 theAppReference = pObj
@@ -644,7 +642,6 @@ End Function
         Dim theSDO As String
         Try
             If theAppReference Is Nothing Then
-                Dim pType As Type
                 Dim pObj As Object
                 pObj = CreateObject("esriFramework.AppRef")
                 theAppReference = pObj
