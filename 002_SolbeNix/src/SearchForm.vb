@@ -302,8 +302,6 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                     ll.Y = yMin
                     ur.X = xMax
                     ur.Y = yMax
-                    Dim ll2 As ESRI.ArcGIS.Geometry.IGeometry = ll
-                    Dim ur2 As ESRI.ArcGIS.Geometry.IGeometry = ur
 
 
                     ' Project Lat, Lon Map Extents
@@ -329,14 +327,11 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                     Else
                         esriFrom_SR = factory.CreateProjectedCoordinateSystem(102113)
                     End If
-                    ll2.SpatialReference = esriFrom_SR
-                    ur2.SpatialReference = esriFrom_SR
+                    ll.SpatialReference = esriFrom_SR
+                    ur.SpatialReference = esriFrom_SR
 
-                    ll2.Project(esriTo_SR)
-                    ur2.Project(esriTo_SR)
-
-                    ll = ll2
-                    ur = ur2
+                    ll.Project(esriTo_SR)
+                    ur.Project(esriTo_SR)
 
                     ' Calculat Map extents 
                     mMinX = ll.X

@@ -363,8 +363,8 @@ End Function
         ' e.g. query = "Select id, name from trees where age > 10" is converted to
         '      (id, name) in (select id, name from trees where age > 10)
         Try
-            Return CStr("(m.title, m.catalog_name, m.geometry_type) in " & vbCrLf & _
-                "(" & vbCrLf & query & vbCrLf & ")")
+            Return "(m.title, m.catalog_name, m.geometry_type) in " & vbCrLf & _
+                "(" & vbCrLf & query & vbCrLf & ")"
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, "Please copy error text and forward to " & HelpEmail)
             Return ""
@@ -544,13 +544,8 @@ End Function
                 pBottomRight.X = xMax
                 pBottomRight.Y = yMax
 
-                Dim pPnt0 As IPoint = pTopLeft
-
-                Dim pPnt1 As IPoint = pBottomRight
-                ' These are the same objects as pTopLeft and pBottomRight. Project changes them in
-                ' place, so the X and Y values used in the SQL below are already geographic.
-                Dim pPolygon As IGeometry = pPnt0
-                Dim pPolygon1 As IGeometry = pPnt1
+                ' Project below changes these points in place, so the X and Y values used in the
+                ' SQL are already geographic.
 
                 Dim pSRefFact As ISpatialReferenceFactory
                 pSRefFact = New SpatialReferenceEnvironment
@@ -584,11 +579,11 @@ End Function
                 End If
 
                 'assign the spatial reference of the map, then project the corners to the geographic system
-                pPolygon.SpatialReference = pSRef1
-                pPolygon1.SpatialReference = pSRef1
+                pTopLeft.SpatialReference = pSRef1
+                pBottomRight.SpatialReference = pSRef1
 
-                pPolygon.Project(pSRefGeographic)
-                pPolygon1.Project(pSRefGeographic)
+                pTopLeft.Project(pSRefGeographic)
+                pBottomRight.Project(pSRefGeographic)
 
                 Dim theLoader As New clsLoadResultsTable
                 theLoader.Stats_Recorder("Spatial Search", " ", pTopLeft.X & ", " & pTopLeft.Y & ", " & pBottomRight.X & ", " & pBottomRight.Y)
@@ -681,12 +676,6 @@ End Function
                 pBottomRight.X = xMax
                 pBottomRight.Y = yMax
 
-                Dim pPnt0 As IPoint = pTopLeft
-
-                Dim pPnt1 As IPoint = pBottomRight
-                Dim pPolygon As IGeometry = pPnt0
-                Dim pPolygon1 As IGeometry = pPnt1
-
                 Dim pSRefFact As ISpatialReferenceFactory
                 pSRefFact = New SpatialReferenceEnvironment
 
@@ -718,10 +707,10 @@ End Function
                 End If
 
                 'assign the spatial reference of the map, then project the corners to the geographic system
-                pPolygon.SpatialReference = pSRef1
-                pPolygon1.SpatialReference = pSRef1
-                pPolygon.Project(pSRefGeographic)
-                pPolygon1.Project(pSRefGeographic)
+                pTopLeft.SpatialReference = pSRef1
+                pBottomRight.SpatialReference = pSRef1
+                pTopLeft.Project(pSRefGeographic)
+                pBottomRight.Project(pSRefGeographic)
 
                 Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
                 Dim sRelate As String = "sdo_geom.relate" & _
