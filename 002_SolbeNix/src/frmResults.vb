@@ -15,11 +15,11 @@ Public Class frmResults
         Dim aCount As Integer ' How many rows selected
         Dim badCall As Boolean
         Dim theLayers() As String = Nothing ' set array to null to clear previous file names from previous activities
-        Dim aRecorder As String  ' Each time someone adds layer preping to recorde it
+        Dim theLayerName As String  ' Each time someone adds layer preping to recorde it
         Dim theAdd As clsGrabbingData
         Dim i As Integer
         Dim statsRecorder As clsLoadResultsTable
-        Dim theLayer As String
+        Dim theGeometryType As String
         Try
             aCount = dgvSearchResults.Rows.GetRowCount(DataGridViewElementStates.Selected) ' How many rows got selected?
             If aCount > 0 Then 'Rows got selected
@@ -31,13 +31,13 @@ Public Class frmResults
                 ' column and Cells(2) is the GeometryType column, so reordering the designer
                 ' columns changes what is logged and passed to GrabLayer.
                 For i = 0 To (aCount - 1)
-                    aRecorder = dgvSearchResults.SelectedRows.Item(i).Cells(1).Value 'get name of layer selected
+                    theLayerName = dgvSearchResults.SelectedRows.Item(i).Cells(1).Value 'get name of layer selected
                     ' The stats row is written before GrabLayer runs, so an add that later fails
                     ' is still counted. badCall is overwritten and never checked.
-                    badCall = statsRecorder.Stats_Recorder("Add Layer", aRecorder, " ")
-                    theLayer = dgvSearchResults.SelectedRows.Item(i).Cells(2).Value
+                    badCall = statsRecorder.Stats_Recorder("Add Layer", theLayerName, " ")
+                    theGeometryType = dgvSearchResults.SelectedRows.Item(i).Cells(2).Value
                     theAdd = New clsGrabbingData ' Get layers or messge user about error
-                    badCall = theAdd.GrabLayer(aRecorder, theLayer) ' Get layers or messge user about error
+                    badCall = theAdd.GrabLayer(theLayerName, theGeometryType) ' Get layers or messge user about error
 
                 Next
 
@@ -168,7 +168,7 @@ Public Class frmResults
         MsgBox("In recorder")
         ' This function writes to a stats table that tracks each addition of a layer
         Dim myThisFeatureWorkspaceStats As IFeatureWorkspace
-        Dim thePatron As Integer
+        Dim thePatronIndex As Integer
         Dim theActionIndex As Integer
         Dim theLayerIndex As Integer
         Dim theLOG_DAY As Integer
@@ -200,7 +200,7 @@ Public Class frmResults
         myRowBufferStats = myTable.CreateRowBuffer
         ' FindField returns -1 for a field missing from the table, and setting Value(-1) below
         ' throws.
-        thePatron = myRowBufferStats.Fields.FindField("PATRON")
+        thePatronIndex = myRowBufferStats.Fields.FindField("PATRON")
         theActionIndex = myRowBufferStats.Fields.FindField("ACTION_PERFORMED")
         theLayerIndex = myRowBufferStats.Fields.FindField("LAYER_NAME")
         theLOG_DAY = myRowBufferStats.Fields.FindField("LOG_DAY")
@@ -214,7 +214,7 @@ Public Class frmResults
 
         ' If no login form exists yet, a new one is created, so PATRON gets whatever a fresh
         ' frmLogin holds.
-        myRowBufferStats.Value(thePatron) = GlobalVars.FormfrmLogin.theUsernameTxt
+        myRowBufferStats.Value(thePatronIndex) = GlobalVars.FormfrmLogin.theUsernameTxt
 
         myRowBufferStats.Value(theActionIndex) = theAction
 
@@ -247,7 +247,7 @@ Public Class frmResults
     End Sub
 
 
-    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSearchResults.CellContentClick
+    Private Sub dgvSearchResults_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSearchResults.CellContentClick
         TopMost = False
     End Sub
     Private Sub flxResults_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
