@@ -111,9 +111,9 @@ ErrorHandler:
       Dim result As Boolean
       Dim myStats As clsLoadResultsTable = New clsLoadResultsTable
       result = myStats.Stats_Recorder("Browse all data", " ", " ")
-      Dim [myClass] As New clsLoadResultsTable
+      Dim myLoadResultsTable As New clsLoadResultsTable
       ' An empty where clause loads every row of the metadata view.
-      result = [myClass].LoadResultsTable("SDE_DATA.sds_metadata_vector_raster_mv m", "")
+      result = myLoadResultsTable.LoadResultsTable("SDE_DATA.sds_metadata_vector_raster_mv m", "")
       Me.Hide()
       ' The results form is created on first use and then reused.
       If FormFrmResults Is Nothing Then

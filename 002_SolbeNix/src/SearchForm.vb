@@ -587,8 +587,8 @@ Alias "GetUserNameA" (ByVal lpbuffer As String, ByRef nSize As Integer) As Integ
                     ShapeType = Replace(CStr(dgvSearchResults.SelectedRows.Item(i).Cells(2).Value), "Paper Map", "Raster")
 
                     ' Release Tab Code 
-                    Dim loader2 As clsGrabbingData = New clsGrabbingData()
-                    temp = loader2.GrabLayer(layerID, ShapeType)
+                    Dim grabber As clsGrabbingData = New clsGrabbingData()
+                    temp = grabber.GrabLayer(layerID, ShapeType)
                 Next i
             Else
                 MsgBox("Please select one or more layers by clicking on the box to the left of the layer(s) you want to add (use the ctrl key to select multiple layers)", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Pelsalia Geodata Search Tool")

@@ -138,9 +138,9 @@ Public Class clsExtCommand
     ''' </summary>
     Sub OnClick() Implements ESRI.ArcGIS.SystemUI.ICommand.OnClick
 
-        Dim LoginProcess As clsSDELogin
-        LoginProcess = New clsSDELogin
-        Dim LoginFurther As Boolean = LoginProcess.LoginProcess
+        Dim theLogin As clsSDELogin
+        theLogin = New clsSDELogin
+        Dim LoginFurther As Boolean = theLogin.LoginProcess
 
         If LoginFurther = False Then
             Exit Sub
