@@ -316,7 +316,7 @@ End Function
     ''' An empty input or an operator other than exactly "AND", "OR" or "AND NOT" (case-sensitive)
     ''' yields "".
     ''' </summary>
-    Public Function CombineQueries(ByVal query1 As String, ByVal query2 As String, ByVal operator_Renamed As String) As String
+    Public Function CombineQueries(ByVal query1 As String, ByVal query2 As String, ByVal conjunction As String) As String
         ' Creates a single SQL statement that combines query1 and query2.
         ' The operator (conjunction) presented to the user 
         ' (for each search box after the first): 
@@ -327,13 +327,13 @@ End Function
         '    (stuff1) AND NOT (stuff2)   becomes (stuff1) MINUS     (stuff2)
 
 
-        If Len(query1) = 0 Or Len(query2) = 0 Or Len(operator_Renamed) = 0 Then
+        If Len(query1) = 0 Or Len(query2) = 0 Or Len(conjunction) = 0 Then
             Return ""
-        ElseIf operator_Renamed = "AND" Then
+        ElseIf conjunction = "AND" Then
             Return "(" & vbCrLf & query1 & vbCrLf & ") INTERSECT (" & vbCrLf & query2 & vbCrLf & ")"
-        ElseIf operator_Renamed = "OR" Then
+        ElseIf conjunction = "OR" Then
             Return "(" & vbCrLf & query1 & vbCrLf & ") UNION (" & vbCrLf & query2 & vbCrLf & ")"
-        ElseIf operator_Renamed = "AND NOT" Then
+        ElseIf conjunction = "AND NOT" Then
             Return "(" & vbCrLf & query1 & vbCrLf & ") MINUS (" & vbCrLf & query2 & vbCrLf & ")"
         Else
             Return ""

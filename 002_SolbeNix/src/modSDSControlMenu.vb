@@ -7,7 +7,7 @@ Module modSDSControlMenu
 
   Private Const MF_BYCOMMAND As Integer = &H0
 
-  Public Function DeleteFromControlMenu(ByVal hwnd As Integer, ByVal Command_Renamed As Integer) As Integer
+  Public Function DeleteFromControlMenu(ByVal hwnd As Integer, ByVal commandId As Integer) As Integer
 
     Dim hMenu As Integer
 
@@ -20,7 +20,7 @@ Module modSDSControlMenu
     If hMenu = 0 Then Exit Function
 
     ' MF_BYCOMMAND makes the second argument a command ID such as SC_CLOSE, not a menu position.
-    DeleteFromControlMenu = DeleteMenu(hMenu, Command_Renamed, MF_BYCOMMAND)
+    DeleteFromControlMenu = DeleteMenu(hMenu, commandId, MF_BYCOMMAND)
 
   End Function
 
