@@ -277,7 +277,7 @@ def make_query(text):
 
 
 def search(docs, params):
-    """Documents matching q and every fq, sorted, cut to start/rows; gives (numFound, hits)."""
+    """Documents matching q and every fq, sorted, cut to start/rows; gives (numFound, hits, start)."""
     q = params.get("q", [""])[0]
     query = make_query(q) if q.strip() else None  # no query matches nothing
     filters = [make_query(f) for f in params.get("fq", []) if f.strip()]
