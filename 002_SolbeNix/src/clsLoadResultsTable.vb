@@ -531,18 +531,15 @@ End Function
                 Dim yMax = pDoc.ActiveView.Extent.YMax
 
 
-                ' Despite the names, pTopLeft holds the minimum corner and pBottomRight the
-                ' maximum corner. This matches the min-x, min-y, max-x, max-y order of the
-                ' ordinate array below.
-                Dim pTopLeft As IPoint
-                Dim pBottomRight As IPoint
-                pTopLeft = New PointClass
-                pBottomRight = New PointClass
+                Dim pLowerLeft As IPoint
+                Dim pUpperRight As IPoint
+                pLowerLeft = New PointClass
+                pUpperRight = New PointClass
 
-                pTopLeft.X = xMin
-                pTopLeft.Y = yMin
-                pBottomRight.X = xMax
-                pBottomRight.Y = yMax
+                pLowerLeft.X = xMin
+                pLowerLeft.Y = yMin
+                pUpperRight.X = xMax
+                pUpperRight.Y = yMax
 
                 ' Project below changes these points in place, so the X and Y values used in the
                 ' SQL are already geographic.
@@ -579,14 +576,14 @@ End Function
                 End If
 
                 'assign the spatial reference of the map, then project the corners to the geographic system
-                pTopLeft.SpatialReference = pSRef1
-                pBottomRight.SpatialReference = pSRef1
+                pLowerLeft.SpatialReference = pSRef1
+                pUpperRight.SpatialReference = pSRef1
 
-                pTopLeft.Project(pSRefGeographic)
-                pBottomRight.Project(pSRefGeographic)
+                pLowerLeft.Project(pSRefGeographic)
+                pUpperRight.Project(pSRefGeographic)
 
                 Dim theLoader As New clsLoadResultsTable
-                theLoader.Stats_Recorder("Spatial Search", " ", pTopLeft.X & ", " & pTopLeft.Y & ", " & pBottomRight.X & ", " & pBottomRight.Y)
+                theLoader.Stats_Recorder("Spatial Search", " ", pLowerLeft.X & ", " & pLowerLeft.Y & ", " & pUpperRight.X & ", " & pUpperRight.Y)
 
                 ' West, South, East and North are unqualified, so they resolve to columns of the
                 ' catalogue table m. A layer must touch the view rectangle within tolerance
@@ -599,15 +596,15 @@ End Function
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)), 'ANYINTERACT', " & _
                 "MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
-                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pLowerLeft.X.ToString(inv) & "," & pLowerLeft.Y.ToString(inv) & "," & _
+                pUpperRight.X.ToString(inv) & "," & pUpperRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
                 "and (SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)),0.001) " & _
                 "/ SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
-                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")),0.001) < 1000)"
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pLowerLeft.X.ToString(inv) & "," & pLowerLeft.Y.ToString(inv) & "," & _
+                pUpperRight.X.ToString(inv) & "," & pUpperRight.Y.ToString(inv) & ")),0.001) < 1000)"
 
                 RunMapQuery = LoadResultsTable("SDE_DATA.sds_metadata_vector_raster_mv m", sRelate)
 
@@ -666,15 +663,15 @@ End Function
                 Dim yMax = pDoc.ActiveView.Extent.YMax
 
 
-                Dim pTopLeft As IPoint
-                Dim pBottomRight As IPoint
-                pTopLeft = New PointClass
-                pBottomRight = New PointClass
+                Dim pLowerLeft As IPoint
+                Dim pUpperRight As IPoint
+                pLowerLeft = New PointClass
+                pUpperRight = New PointClass
 
-                pTopLeft.X = xMin
-                pTopLeft.Y = yMin
-                pBottomRight.X = xMax
-                pBottomRight.Y = yMax
+                pLowerLeft.X = xMin
+                pLowerLeft.Y = yMin
+                pUpperRight.X = xMax
+                pUpperRight.Y = yMax
 
                 Dim pSRefFact As ISpatialReferenceFactory
                 pSRefFact = New SpatialReferenceEnvironment
@@ -707,10 +704,10 @@ End Function
                 End If
 
                 'assign the spatial reference of the map, then project the corners to the geographic system
-                pTopLeft.SpatialReference = pSRef1
-                pBottomRight.SpatialReference = pSRef1
-                pTopLeft.Project(pSRefGeographic)
-                pBottomRight.Project(pSRefGeographic)
+                pLowerLeft.SpatialReference = pSRef1
+                pUpperRight.SpatialReference = pSRef1
+                pLowerLeft.Project(pSRefGeographic)
+                pUpperRight.Project(pSRefGeographic)
 
                 Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
                 Dim sRelate As String = "sdo_geom.relate" & _
@@ -719,15 +716,15 @@ End Function
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)), 'ANYINTERACT', " & _
                 "MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
-                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pLowerLeft.X.ToString(inv) & "," & pLowerLeft.Y.ToString(inv) & "," & _
+                pUpperRight.X.ToString(inv) & "," & pUpperRight.Y.ToString(inv) & ")), 0.0001) = 'TRUE' " & _
                 "and (SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
                 "MDSYS.SDO_ORDINATE_ARRAY(West,South, East,North)),0.001) " & _
                 "/ SDO_GEOM.SDO_AREA(MDSYS.SDO_GEOMETRY(2003, 8307, NULL," & _
                 "MDSYS.SDO_ELEM_INFO_ARRAY(1,1003,3)," & _
-                "MDSYS.SDO_ORDINATE_ARRAY(" & pTopLeft.X.ToString(inv) & "," & pTopLeft.Y.ToString(inv) & "," & _
-                pBottomRight.X.ToString(inv) & "," & pBottomRight.Y.ToString(inv) & ")),0.001) < 1000)"
+                "MDSYS.SDO_ORDINATE_ARRAY(" & pLowerLeft.X.ToString(inv) & "," & pLowerLeft.Y.ToString(inv) & "," & _
+                pUpperRight.X.ToString(inv) & "," & pUpperRight.Y.ToString(inv) & ")),0.001) < 1000)"
 
                 theSDO = sRelate
 
