@@ -469,14 +469,14 @@ End Function
             Else
 
                 Dim strMsg As String
-                strMsg = "No layers were found using the search criteria." & Chr(13)
-                strMsg = strMsg & " " & Chr(13)
-                strMsg = strMsg & "Please broaden your search criteria or use wildcards" & Chr(13)
-                strMsg = strMsg & "if you are unsure of the spelling" & Chr(13)
-                strMsg = strMsg & " " & Chr(13)
-                strMsg = strMsg & "! substitutes for a single letter," & Chr(13)
-                strMsg = strMsg & "* substititutes for multiple letters and can be" & Chr(13)
-                strMsg = strMsg & "at the beginning or end of a word." & Chr(13)
+                strMsg = "No layers were found using the search criteria." & vbCr
+                strMsg = strMsg & " " & vbCr
+                strMsg = strMsg & "Please broaden your search criteria or use wildcards" & vbCr
+                strMsg = strMsg & "if you are unsure of the spelling" & vbCr
+                strMsg = strMsg & " " & vbCr
+                strMsg = strMsg & "! substitutes for a single letter," & vbCr
+                strMsg = strMsg & "* substititutes for multiple letters and can be" & vbCr
+                strMsg = strMsg & "at the beginning or end of a word." & vbCr
                 MsgBox(strMsg, MsgBoxStyle.Information, "Warning")
             End If
 
@@ -818,14 +818,14 @@ End Function
         If TheResults = True Then
         Else
             Dim strMsg As String
-            strMsg = "No layers were found using the search criteria." & Chr(13)
-            strMsg = strMsg & " " & Chr(13)
-            strMsg = strMsg & "Please broaden your search criteria or use wildcards" & Chr(13)
-            strMsg = strMsg & "if you are unsure of the spelling" & Chr(13)
-            strMsg = strMsg & " " & Chr(13)
-            strMsg = strMsg & "! substitutes for a single letter," & Chr(13)
-            strMsg = strMsg & "* substititutes for multiple letters and can be" & Chr(13)
-            strMsg = strMsg & "at the beginning or end of a word." & Chr(13)
+            strMsg = "No layers were found using the search criteria." & vbCr
+            strMsg = strMsg & " " & vbCr
+            strMsg = strMsg & "Please broaden your search criteria or use wildcards" & vbCr
+            strMsg = strMsg & "if you are unsure of the spelling" & vbCr
+            strMsg = strMsg & " " & vbCr
+            strMsg = strMsg & "! substitutes for a single letter," & vbCr
+            strMsg = strMsg & "* substititutes for multiple letters and can be" & vbCr
+            strMsg = strMsg & "at the beginning or end of a word." & vbCr
             MsgBox(strMsg, MsgBoxStyle.Information, "Warning")
         End If
 
