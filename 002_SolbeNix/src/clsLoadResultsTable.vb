@@ -541,8 +541,6 @@ End Function
                 pUpperRight.X = xMax
                 pUpperRight.Y = yMax
 
-                ' Project below changes these points in place, so the X and Y values used in the
-                ' SQL are already geographic.
 
                 Dim pSRefFact As ISpatialReferenceFactory
                 pSRefFact = New SpatialReferenceEnvironment
